@@ -1,0 +1,63 @@
+''' <summary>
+''' 各モジュールが共有する試験データと、フォルダ・ファイルの共通処理。
+''' </summary>
+Module Common
+    Public Const CSIDL_PERSONAL As Integer = 5
+    Public Const CSIDL_APPDATA As Integer = 26
+
+    '設問情報
+    Public Structure QuestionInfoType
+        Public Question As String
+        Public Keyword1 As String
+        Public Keyword2 As String
+        Public ContextID1 As Integer
+        Public ContextID2 As Integer
+        Public Skill As String
+        Public Rank As String
+        Public SyouTask As Short
+        Public Point1 As Short
+        Public BeforeQuestion As Short
+        Public BeforePara1 As String
+        Public BeforePara2 As String
+        Public BeforePara3 As String
+        Public AfterQuestion As Short
+        Public AfterPara1 As String
+        Public AfterPara2 As String
+    End Structure
+
+    '問題情報
+    Public Structure ShikenInfoType
+        Public QuestionFile As String
+        Public Question As String
+        Public SetsumonCount As Short
+        Public QuestionInfo() As QuestionInfoType
+    End Structure
+
+    Public ShikenInfo(9998, 29) As ShikenInfoType
+    'プログラムのフォルダ（区切り文字で終わる）
+    Public SourceDir As String
+
+    ''' <summary>
+    ''' SourceDir を決め、第1回～第5回と 9998 行の設問情報を確保してから問題を読み込む。
+    ''' </summary>
+    Public Sub LoadShikenInfo()
+        Dim i As Integer
+        SourceDir = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
+        For Each r As Integer In New Integer() {0, 1, 2, 3, 4, 9998}
+            For i = 0 To 29
+                ReDim ShikenInfo(r, i).QuestionInfo(0)
+            Next
+        Next
+        SetQuestion1()
+        SetQuestion2()
+        SetQuestion3()
+        SetQuestion4()
+        SetQuestion5()
+        SetQuestionX()
+    End Sub
+
+    '特殊フォルダ（CSIDL 番号、Environment.SpecialFolder と同じ値）
+    Public Function GetFolderPath(ByVal n As Integer) As String
+        Return Environment.GetFolderPath(CType(n, Environment.SpecialFolder))
+    End Function
+End Module

@@ -34,6 +34,12 @@ Module Common
     End Structure
 
     Public ShikenInfo(9998, 29) As ShikenInfoType
+    '採点結果（True = 正解）。採点関数はここに結果を残す
+    Public Q1 As Boolean
+    'Excel（自動化オブジェクト）
+    Public MyApp As Microsoft.Office.Interop.Excel.Application
+    '現在の問題のブック名
+    Public QuestionFileName As String
     'プログラムのフォルダ（区切り文字で終わる）
     Public SourceDir As String
 
@@ -54,6 +60,48 @@ Module Common
         SetQuestion4()
         SetQuestion5()
         SetQuestionX()
+    End Sub
+
+    'Excel を起動する
+    Public Sub StartExcel()
+        MyApp = CreateObject("Excel.Application")
+    End Sub
+
+    'Excel 2010 のリボン・クイック アクセス ツール バーのユーザー設定ファイル
+    Public ReadOnly Property OfficeUIFile As String
+        Get
+            Return Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Microsoft\Office\Excel.officeUI"
+        End Get
+    End Property
+
+    Public Function FileExist(ByVal path As String) As Boolean
+        Return IO.File.Exists(path)
+    End Function
+
+    '値が期待値から誤差以内か
+    Public Function ValueCheckWithError(ByVal value As Double, ByVal expected As Double, ByVal tolerance As Double) As Boolean
+        Return Math.Abs(value - expected) <= tolerance
+    End Function
+
+    '保存されたブック（zip）をフォルダに展開する。前に展開したものは消す
+    Public Sub DecompressFile(ByVal zipFile As String, ByVal folder As String)
+        If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
+        IO.Compression.ZipFile.ExtractToDirectory(zipFile, folder)
+    End Sub
+
+    Public Function ReadTextFile(ByVal path As String) As String
+        Return IO.File.ReadAllText(path, Text.Encoding.UTF8)
+    End Function
+
+    Public Function ReadTextFileSHIFTJIS(ByVal path As String) As String
+        Return IO.File.ReadAllText(path, Text.Encoding.GetEncoding("shift_jis"))
+    End Function
+
+    'コマンド バーの名前をデバッグ出力に書く
+    Public Sub OutputCommandBars()
+        For Each bar In MyApp.CommandBars
+            Debug.WriteLine(bar.Name)
+        Next
     End Sub
 
     '特殊フォルダ（CSIDL 番号、Environment.SpecialFolder と同じ値）

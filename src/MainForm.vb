@@ -1,6 +1,7 @@
 Public Class MainForm
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         LoadShikenInfo()
+        StartExcel()
         Dim n As Integer
         For n = 1 To 5
             lstKai.Items.Add("第" & n.ToString & "回")

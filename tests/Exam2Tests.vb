@@ -1,0 +1,50 @@
+Imports System.Text
+Imports Microsoft.Office.Interop.Excel
+
+''' <summary>
+''' 第2回の採点（CheckQ2 と Q1）。
+''' </summary>
+Public Class Exam2Tests
+    Private Function Grade(ByVal task As Short) As Boolean
+        Q1 = Nothing
+        CheckQ2(task)
+        Return Q1
+    End Function
+
+    Private Const Qat As String = "<mso:customUI xmlns:mso=""http://schemas.microsoft.com/office/2009/07/customui""><mso:ribbon><mso:qat><mso:documentControls>{0}</mso:documentControls></mso:qat></mso:ribbon></mso:customUI>"
+    Private Const MacroButton As String = "<mso:button idQ=""doc:シート名"" visible=""true"" label=""シート名"" imageMso=""ListMacros"" onAction=""シート名""/>"
+
+    'このブックだけのクイック アクセス ツール バーのボタンを、保存したブックの CustomUI.xml から読む
+    <Fact>
+    Public Sub ToolbarButtonReadFromSavedBook()
+        File.Delete(GetFolderPath(CSIDL_PERSONAL) & "\ex02-01.xlsm")
+        OpenBook("ex02-01.xlsm")
+        MyApp.Worksheets(1).Name = "9月佐藤花子"
+        Assert.False(Grade(0))
+        SaveBookPart("ex02-01.xlsm", "userCustomization/CustomUI.xml", Encoding.UTF8.GetBytes(String.Format(Qat, MacroButton & "<mso:button idQ=""mso:FileSave"" visible=""true""/>")))
+        Assert.False(Grade(0))
+        SaveBookPart("ex02-01.xlsm", "userCustomization/CustomUI.xml", Encoding.UTF8.GetBytes(String.Format(Qat, MacroButton)))
+        Assert.True(Grade(0))
+        MyApp.Worksheets(1).Name = "Sheet1"
+        Assert.False(Grade(0))
+    End Sub
+
+    Private Function AddSeries(ByVal chart As Chart, ByVal row As Integer, ByVal type As Integer) As Series
+        Return chart.SeriesCollection.Add(New Series With {.ChartType = type,
+            .Formula = "=SERIES(売上!$A$" & row & ",売上!$B$3:$G$3,売上!$B$" & row & ":$G$" & row & "," & (row - 3) & ")"})
+    End Function
+
+    <Fact>
+    Public Sub ChartSeriesAddedWithTheSameType()
+        OpenBook("ex02-03.xlsx")
+        Dim chart = MyApp.Worksheets(1).ChartObjects.Add(New ChartObject).Chart
+        For row = 4 To 6
+            AddSeries(chart, row, 92)
+        Next
+        Assert.False(Grade(2))
+        Dim added = AddSeries(chart, 7, XlChartType.xlColumnClustered)
+        Assert.False(Grade(2))
+        added.ChartType = 92
+        Assert.True(Grade(2))
+    End Sub
+End Class

@@ -24,6 +24,7 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Trendline
         Public Property Name As String = ""
         Public Property Type As XlTrendlineType = XlTrendlineType.xlLinear
+        Public Property Order As Integer = 2
         Public Property Forward As Double
         Public Property DisplayEquation As Boolean
         Public Property DisplayRSquared As Boolean

@@ -11,6 +11,10 @@ Namespace Microsoft.Office.Interop.Excel
         xlCombination = -4111
     End Enum
 
+    Public Enum Constants
+        xlCombination = -4111
+    End Enum
+
     Public Enum XlAxisGroup
         xlPrimary = 1
         xlSecondary = 2

@@ -17,8 +17,8 @@ Namespace Microsoft.Office.Interop.Excel
         Private _errors As ItemList(Of [Error])
         Public Property NumberFormatLocal As String = "G/標準"
         Public Property VerticalAlignment As XlVAlign = XlVAlign.xlVAlignBottom
-        Public ReadOnly Property Interior As New Interior
-        Public ReadOnly Property Font As New Font
+        Private ReadOnly _interior As New Interior
+        Private ReadOnly _font As New Font
         'トレース矢印の先（参照元・参照先）
         Public ReadOnly PrecedentArrows As New List(Of Range)
         Public ReadOnly DependentArrows As New List(Of Range)
@@ -82,7 +82,9 @@ Namespace Microsoft.Office.Interop.Excel
                 If Not IsCell Then
                     For Each c In CellList : c.Value = v : Next
                 Else
+                    If Sheet.ProtectContents AndAlso _locked Then Throw New COMException("保護されているシートのセルは変更できません。", &H800A03EC)
                     _value = v
+                    _text = Nothing
                 End If
             End Set
         End Property
@@ -107,12 +109,13 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        '表示される文字列（書式で決まるものは実行時に設定する。なければ値の文字列）
+        '表示される文字列（実行時に設定したもの。なければ数値は表示形式で、ほかは値の文字列）
         Public Property Text As String
             Get
                 If Not IsCell Then Return First.Text
                 If _text IsNot Nothing Then Return _text
                 If _value Is Nothing Then Return ""
+                If IsNumeric(_value) AndAlso Not TypeOf _value Is String AndAlso NumberFormatLocal <> "G/標準" Then Return CDbl(_value).ToString(NumberFormatLocal)
                 Return CStr(_value)
             End Get
             Set(ByVal t As String)
@@ -135,6 +138,21 @@ Namespace Microsoft.Office.Interop.Excel
             Set(ByVal v As Object)
                 For Each c In CellList : c._locked = CBool(v) : Next
             End Set
+        End Property
+
+        '書式（複数のセルでは最初のセルを読み、すべてのセルに書く）
+        Public ReadOnly Property Font As Font
+            Get
+                If IsCell Then Return _font
+                Return New Font(CellList.Select(Function(c) c._font))
+            End Get
+        End Property
+
+        Public ReadOnly Property Interior As Interior
+            Get
+                If IsCell Then Return _interior
+                Return New Interior(CellList.Select(Function(c) c._interior))
+            End Get
         End Property
 
         Public ReadOnly Property Validation As Validation
@@ -213,6 +231,11 @@ Namespace Microsoft.Office.Interop.Excel
             Sheet.Parent.App.Selection = Me
         End Sub
 
+        'セル範囲はワークシートではない（Excel と同じく、変換は実行時に失敗する）
+        Public Shared Narrowing Operator CType(ByVal r As Range) As Worksheet
+            Throw New InvalidCastException("Range を Worksheet に変換できません。")
+        End Operator
+
         Friend Shared Function ColumnName(ByVal c As Integer) As String
             Dim s As String = ""
             While c > 0
@@ -240,14 +263,80 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Ignore As Boolean
     End Class
 
+    '書式の値の入れ物。複数のセルのものは、最初のセルの値を読み、すべてのセルに書く
+    Public MustInherit Class CellFormat
+        Private ReadOnly values As New Dictionary(Of String, Object)
+        Private ReadOnly targets As List(Of CellFormat)
+
+        Protected Sub New(ByVal targets As IEnumerable(Of CellFormat))
+            If targets IsNot Nothing Then Me.targets = targets.ToList()
+        End Sub
+
+        Protected Function GetValue(ByVal name As String, ByVal defaultValue As Object) As Object
+            If targets IsNot Nothing Then Return targets(0).GetValue(name, defaultValue)
+            If values.ContainsKey(name) Then Return values(name)
+            Return defaultValue
+        End Function
+
+        Protected Sub SetValue(ByVal name As String, ByVal v As Object)
+            If targets Is Nothing Then
+                values(name) = v
+            Else
+                For Each t In targets : t.SetValue(name, v) : Next
+            End If
+        End Sub
+    End Class
+
     Public Class Interior
-        Public Property Color As Object = 16777215
+        Inherits CellFormat
+
+        Public Sub New(Optional ByVal targets As IEnumerable(Of Interior) = Nothing)
+            MyBase.New(targets)
+        End Sub
+
+        Public Property Color As Object
+            Get
+                Return GetValue("Color", 16777215)
+            End Get
+            Set(ByVal v As Object)
+                SetValue("Color", v)
+            End Set
+        End Property
     End Class
 
     Public Class Font
-        Public Property Bold As Object = False
-        Public Property Italic As Object = False
-        Public Property Color As Object = 0
+        Inherits CellFormat
+
+        Public Sub New(Optional ByVal targets As IEnumerable(Of Font) = Nothing)
+            MyBase.New(targets)
+        End Sub
+
+        Public Property Bold As Object
+            Get
+                Return GetValue("Bold", False)
+            End Get
+            Set(ByVal v As Object)
+                SetValue("Bold", v)
+            End Set
+        End Property
+
+        Public Property Italic As Object
+            Get
+                Return GetValue("Italic", False)
+            End Get
+            Set(ByVal v As Object)
+                SetValue("Italic", v)
+            End Set
+        End Property
+
+        Public Property Color As Object
+            Get
+                Return GetValue("Color", 0)
+            End Get
+            Set(ByVal v As Object)
+                SetValue("Color", v)
+            End Set
+        End Property
     End Class
 
     Public Class Validation

@@ -6,9 +6,12 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly App As Application
         Friend ReadOnly SheetOrder As New List(Of SheetBase)
         Friend ActiveSheetObject As SheetBase
-        Private _password As String
+        Private _protectPassword As String
 
         Public Property FullName As String = ""
+        '開くとき・書き込むときのパスワード（保存するときに付く）
+        Public Property Password As String = ""
+        Public Property WritePassword As String = ""
         Public Property [ReadOnly] As Boolean
         Public Property Saved As Boolean = True
         Public Property Final As Boolean
@@ -55,13 +58,13 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         Public Sub Protect(Optional ByVal Password As String = "", Optional ByVal [Structure] As Boolean = True, Optional ByVal Windows As Boolean = False)
-            _password = Password
+            _protectPassword = Password
             _ProtectStructure = [Structure]
             _ProtectWindows = Windows
         End Sub
 
         Public Sub Unprotect(Optional ByVal Password As String = "")
-            If (ProtectStructure OrElse ProtectWindows) AndAlso Password <> _password Then Throw New COMException("パスワードが正しくありません。", &H800A03EC)
+            If (ProtectStructure OrElse ProtectWindows) AndAlso Password <> _protectPassword Then Throw New COMException("パスワードが正しくありません。", &H800A03EC)
             _ProtectStructure = False
             _ProtectWindows = False
         End Sub
@@ -71,14 +74,16 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         '保存先にファイルを書く（元のファイルがあればその写し）。パスワードは次に開くときに確かめる
-        Public Sub SaveAs(ByVal Filename As String, Optional ByVal FileFormat As Object = Nothing, Optional ByVal Password As String = "", Optional ByVal WriteResPassword As String = "")
+        Public Sub SaveAs(ByVal Filename As String, Optional ByVal FileFormat As Object = Nothing, Optional ByVal Password As String = Nothing, Optional ByVal WriteResPassword As String = Nothing)
+            If Password IsNot Nothing Then Me.Password = Password
+            If WriteResPassword IsNot Nothing Then WritePassword = WriteResPassword
             Dim path As String = IO.Path.GetFullPath(Filename)
             If IO.File.Exists(FullName) Then
                 IO.File.Copy(FullName, path, True)
             Else
                 IO.File.WriteAllBytes(path, New Byte() {})
             End If
-            App.SavedPasswords(path) = New String() {Password, WriteResPassword}
+            App.SavedPasswords(path) = New String() {Me.Password, WritePassword}
             FullName = path
             Saved = True
         End Sub
@@ -136,5 +141,10 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class CustomProperty
         Public Property Name As String
         Public Property Value As Object
+
+        'ブックのプロパティはシートのプロパティではない（変換は実行時に失敗する）
+        Public Shared Narrowing Operator CType(ByVal p As DocumentProperty) As CustomProperty
+            Throw New InvalidCastException("DocumentProperty を CustomProperty に変換できません。")
+        End Operator
     End Class
 End Namespace

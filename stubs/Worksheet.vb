@@ -97,6 +97,10 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property TopLeftCell As Range
         Public Property Chart As Chart
         Public ReadOnly Property ControlFormat As New ControlFormat
+
+        '図形の選択は持たない
+        Public Sub [Select]()
+        End Sub
     End Class
 
     Public Class ControlFormat
@@ -122,8 +126,23 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class DropDown
+        Private ReadOnly items As New List(Of String)
         Public Property Name As String
         Public Property ListFillRange As String = ""
+        Public Property LinkedCell As String = ""
+        Public Property Top As Double
+        Public Property Left As Double
+        Public Property TopLeftCell As Range
+
+        Public ReadOnly Property List(ByVal Index As Integer) As String
+            Get
+                Return items(Index - 1)
+            End Get
+        End Property
+
+        Public Sub AddItem(ByVal Text As String)
+            items.Add(Text)
+        End Sub
     End Class
 
     Public Class Spinner

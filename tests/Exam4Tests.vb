@@ -1,0 +1,39 @@
+Imports Microsoft.Office.Interop.Excel
+
+''' <summary>
+''' 第4回の採点（CheckQ4 と Q1）。
+''' </summary>
+Public Class Exam4Tests
+    Private Function Grade(ByVal task As Short) As Boolean
+        Q1 = Nothing
+        CheckQ4(task)
+        Return Q1
+    End Function
+
+    <Fact>
+    Public Sub SparklinesShareTheVerticalAxis()
+        OpenBook("ex04-16.xlsx")
+        Assert.False(Grade(15))
+        Dim g = MyApp.Worksheets(1).Range("G12,G19").SparklineGroups.Add(XlSparkType.xlSparkLine, "B12:F12,B19:F19")
+        g.Axes.Vertical.MaxScaleType = XlSparkScale.xlSparkScaleGroup
+        Assert.False(Grade(15))
+        g.Axes.Vertical.MinScaleType = XlSparkScale.xlSparkScaleGroup
+        Assert.True(Grade(15))
+    End Sub
+
+    'スピン ボタンの値を表示するセルは「n月」と表示される
+    <Fact>
+    Public Sub SpinnerLinkedToMonthFormattedCell()
+        OpenBook("ex04-28.xlsx")
+        Assert.False(Grade(27))
+        Dim ws = MyApp.ActiveSheet
+        ws.Shapes.Add(New Shape With {.Type = Microsoft.Office.Core.MsoShapeType.msoChart})
+        Dim spin = ws.Shapes.Add(New Shape With {.Type = Microsoft.Office.Core.MsoShapeType.msoFormControl, .FormControlType = XlFormControl.xlSpinner, .Top = 271.5, .Left = 177.75})
+        spin.ControlFormat.Max = 12
+        spin.ControlFormat.Value = 3
+        ws.Range("B20").Value = 3
+        Assert.False(Grade(27))
+        ws.Range("B20").NumberFormatLocal = "0""月"""
+        Assert.True(Grade(27))
+    End Sub
+End Class

@@ -22,6 +22,9 @@ Partial Class MainForm
         Me.lblNo = New System.Windows.Forms.Label()
         Me.lblQuestion = New System.Windows.Forms.Label()
         Me.txtQuestionInfo = New System.Windows.Forms.TextBox()
+        Me.btnStart = New System.Windows.Forms.Button()
+        Me.btnNext = New System.Windows.Forms.Button()
+        Me.txtResult = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
         '
         'lblKai
@@ -60,6 +63,33 @@ Partial Class MainForm
         Me.txtQuestionInfo.Size = New System.Drawing.Size(480, 120)
         Me.txtQuestionInfo.TabIndex = 1
         '
+        'btnStart
+        '
+        Me.btnStart.Location = New System.Drawing.Point(12, 146)
+        Me.btnStart.Name = "btnStart"
+        Me.btnStart.Size = New System.Drawing.Size(160, 28)
+        Me.btnStart.TabIndex = 2
+        Me.btnStart.Text = "開始"
+        '
+        'btnNext
+        '
+        Me.btnNext.Enabled = False
+        Me.btnNext.Location = New System.Drawing.Point(590, 186)
+        Me.btnNext.Name = "btnNext"
+        Me.btnNext.Size = New System.Drawing.Size(80, 28)
+        Me.btnNext.TabIndex = 3
+        Me.btnNext.Text = "次へ"
+        '
+        'txtResult
+        '
+        Me.txtResult.Location = New System.Drawing.Point(190, 220)
+        Me.txtResult.Multiline = True
+        Me.txtResult.Name = "txtResult"
+        Me.txtResult.ReadOnly = True
+        Me.txtResult.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txtResult.Size = New System.Drawing.Size(480, 188)
+        Me.txtResult.TabIndex = 4
+        '
         'MainForm
         '
         Me.ClientSize = New System.Drawing.Size(690, 420)
@@ -68,6 +98,9 @@ Partial Class MainForm
         Me.Controls.Add(Me.lblNo)
         Me.Controls.Add(Me.lblQuestion)
         Me.Controls.Add(Me.txtQuestionInfo)
+        Me.Controls.Add(Me.btnStart)
+        Me.Controls.Add(Me.btnNext)
+        Me.Controls.Add(Me.txtResult)
         Me.Name = "MainForm"
         Me.Text = "MOS Excel 2010 Expert 模擬試験"
         Me.ResumeLayout(False)
@@ -79,4 +112,7 @@ Partial Class MainForm
     Friend WithEvents lblNo As System.Windows.Forms.Label
     Friend WithEvents lblQuestion As System.Windows.Forms.Label
     Friend WithEvents txtQuestionInfo As System.Windows.Forms.TextBox
+    Friend WithEvents btnStart As System.Windows.Forms.Button
+    Friend WithEvents btnNext As System.Windows.Forms.Button
+    Friend WithEvents txtResult As System.Windows.Forms.TextBox
 End Class

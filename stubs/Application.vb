@@ -84,7 +84,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If pw(0) <> "" AndAlso CStr(Password) <> pw(0) Then Throw New COMException("パスワードが正しくありません。", &H800A03EC)
                 If pw(1) <> "" AndAlso Not CBool([ReadOnly]) AndAlso CStr(WriteResPassword) <> pw(1) Then Throw New COMException("パスワードが正しくありません。", &H800A03EC)
             End If
-            Dim wb As New Workbook(app) With {.FullName = IO.Path.GetFullPath(Filename), .ReadOnly = CBool([ReadOnly])}
+            Dim wb As New Workbook(app) With {.FullName = IO.Path.GetFullPath(Filename)}
             wb.Worksheets.Add()
             Return Add(wb)
         End Function

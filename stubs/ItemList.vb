@@ -32,7 +32,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public Overridable Function Add(ByVal item As T) As T
+        Public Function Add(ByVal item As T) As T
             List.Add(item)
             Return item
         End Function

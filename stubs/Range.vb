@@ -55,18 +55,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Worksheet As Worksheet
-            Get
-                Return Sheet
-            End Get
-        End Property
-
-        Public ReadOnly Property Row As Integer
-            Get
-                Return Areas(0)(0)
-            End Get
-        End Property
-
         Public ReadOnly Property Column As Integer
             Get
                 Return Areas(0)(1)

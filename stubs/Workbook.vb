@@ -12,7 +12,6 @@ Namespace Microsoft.Office.Interop.Excel
         '開くとき・書き込むときのパスワード（保存するときに付く）
         Public Property Password As String = ""
         Public Property WritePassword As String = ""
-        Public Property [ReadOnly] As Boolean
         Public Property Saved As Boolean = True
         Public Property Final As Boolean
         Public Property MultiUserEditing As Boolean

@@ -92,10 +92,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Close()
             List.Clear()
         End Sub
-
-        Friend Sub Remove(ByVal wb As Workbook)
-            List.Remove(wb)
-        End Sub
     End Class
 
     Public Class Window

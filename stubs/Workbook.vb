@@ -86,10 +86,6 @@ Namespace Microsoft.Office.Interop.Excel
             FullName = path
             Saved = True
         End Sub
-
-        Public Sub Close(Optional ByVal SaveChanges As Object = Nothing)
-            App.Workbooks.Remove(Me)
-        End Sub
     End Class
 
     '1枚のシート（ワークシートまたはグラフ シート）

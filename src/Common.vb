@@ -89,12 +89,17 @@ Module Common
         IO.Compression.ZipFile.ExtractToDirectory(zipFile, folder)
     End Sub
 
+    '読めないファイルは "" とする
     Public Function ReadTextFile(ByVal path As String) As String
-        Return IO.File.ReadAllText(path, Text.Encoding.UTF8)
+        On Error Resume Next
+        ReadTextFile = ""
+        ReadTextFile = IO.File.ReadAllText(path, Text.Encoding.UTF8)
     End Function
 
     Public Function ReadTextFileSHIFTJIS(ByVal path As String) As String
-        Return IO.File.ReadAllText(path, Text.Encoding.GetEncoding("shift_jis"))
+        On Error Resume Next
+        ReadTextFileSHIFTJIS = ""
+        ReadTextFileSHIFTJIS = IO.File.ReadAllText(path, Text.Encoding.GetEncoding("shift_jis"))
     End Function
 
     'コマンド バーの名前をデバッグ出力に書く

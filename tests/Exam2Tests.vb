@@ -47,4 +47,13 @@ Public Class Exam2Tests
         added.ChartType = 92
         Assert.True(Grade(2))
     End Sub
+
+    '日付のユーザー設定プロパティ「請求日付」を名前「請求日」にリンクする（日付の文字列は日本語の表記）
+    <Fact>
+    Public Sub DatePropertyLinkedToName()
+        Dim wb = OpenBook("ex02-22.xlsx")
+        Assert.False(Grade(21))
+        wb.CustomDocumentProperties.Add("請求日付", True, Microsoft.Office.Core.MsoDocProperties.msoPropertyTypeDate, #10/3/2011#, "請求日")
+        Assert.True(Grade(21))
+    End Sub
 End Class

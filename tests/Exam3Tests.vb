@@ -53,4 +53,14 @@ Public Class Exam3Tests
         Assert.True(Grade(12))
         Assert.False(File.Exists(GetFolderPath(CSIDL_PERSONAL) & "\mostemp.xlsx"))
     End Sub
+
+    '保存したブックに CustomUI.xml がなければ不正解
+    <Fact>
+    Public Sub ToolbarButtonMissingFromSavedBook()
+        OpenBook("ex03-02.xlsm")
+        SaveBookPart("ex03-02.xlsm", "xl/workbook.xml", Encoding.UTF8.GetBytes("<workbook/>"))
+        Assert.False(Grade(1))
+        SaveBookPart("ex03-02.xlsm", "userCustomization/customUI.xml", Encoding.UTF8.GetBytes("<mso:ribbon><mso:qat><mso:button onAction=""順位並べ替え""/></mso:qat></mso:ribbon>"))
+        Assert.True(Grade(1))
+    End Sub
 End Class

@@ -97,13 +97,13 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        '表示される文字列（実行時に設定したもの。なければ数値は表示形式で、ほかは値の文字列）
+        '表示される文字列（実行時に設定したもの。なければ数値は表示形式（G/標準 は数値そのまま）で、ほかは値の文字列）
         Public Property Text As String
             Get
                 If Not IsCell Then Return First.Text
                 If _text IsNot Nothing Then Return _text
                 If _value Is Nothing Then Return ""
-                If IsNumeric(_value) AndAlso Not TypeOf _value Is String AndAlso NumberFormatLocal <> "G/標準" Then Return CDbl(_value).ToString(NumberFormatLocal)
+                If IsNumeric(_value) AndAlso Not TypeOf _value Is String Then Return CDbl(_value).ToString(NumberFormatLocal.Replace("G/標準", """" & Math.Abs(CDbl(_value)).ToString() & """"))
                 Return CStr(_value)
             End Get
             Set(ByVal t As String)
@@ -115,20 +115,20 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        'すべて同じならその値、混在なら Nothing
+        'すべて同じならその値、混在なら Null（DBNull）
         Public Property Locked As Object
             Get
                 If IsCell Then Return _locked
                 Dim vals = CellList.Select(Function(c) c._locked).Distinct().ToList()
                 If vals.Count = 1 Then Return vals(0)
-                Return Nothing
+                Return DBNull.Value
             End Get
             Set(ByVal v As Object)
                 For Each c In CellList : c._locked = CBool(v) : Next
             End Set
         End Property
 
-        '書式（複数のセルでは最初のセルを読み、すべてのセルに書く）
+        '書式・入力規則（複数のセルでは、すべてのセルで同じ値を読み、すべてのセルに書く）
         Public ReadOnly Property Font As Font
             Get
                 If IsCell Then Return _font
@@ -145,7 +145,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public ReadOnly Property Validation As Validation
             Get
-                If Not IsCell Then Return First.Validation
+                If Not IsCell Then Return New Validation(CellList.Select(Function(c) c.Validation))
                 If _validation Is Nothing Then _validation = New Validation
                 Return _validation
             End Get
@@ -209,9 +209,10 @@ Namespace Microsoft.Office.Interop.Excel
             Return False
         End Function
 
+        'その番号の矢印がなければセル自身
         Public Function NavigateArrow(ByVal TowardPrecedent As Object, Optional ByVal ArrowNumber As Object = 1, Optional ByVal LinkNumber As Object = 1) As Range
             Dim arrows = If(CBool(TowardPrecedent), PrecedentArrows, DependentArrows)
-            If CInt(ArrowNumber) < 1 OrElse CInt(ArrowNumber) > arrows.Count Then Throw New COMException("トレース矢印がありません。", &H800A03EC)
+            If CInt(ArrowNumber) < 1 OrElse CInt(ArrowNumber) > arrows.Count Then Return Me
             Return arrows(CInt(ArrowNumber) - 1)
         End Function
 
@@ -251,7 +252,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Ignore As Boolean
     End Class
 
-    '書式の値の入れ物。複数のセルのものは、最初のセルの値を読み、すべてのセルに書く
+    '書式の値の入れ物。複数のセルのものは、すべてのセルで同じならその値（違えば Mixed）を読み、すべてのセルに書く
     Public MustInherit Class CellFormat
         Private ReadOnly values As New Dictionary(Of String, Object)
         Private ReadOnly targets As List(Of CellFormat)
@@ -261,9 +262,17 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Protected Function GetValue(ByVal name As String, ByVal defaultValue As Object) As Object
-            If targets IsNot Nothing Then Return targets(0).GetValue(name, defaultValue)
+            If targets IsNot Nothing Then
+                If targets.Select(Function(t) t.GetValue(name, defaultValue)).Distinct().Count() > 1 Then Return Mixed()
+                Return targets(0).GetValue(name, defaultValue)
+            End If
             If values.ContainsKey(name) Then Return values(name)
             Return defaultValue
+        End Function
+
+        'セルごとに違う値は Null（DBNull）
+        Protected Overridable Function Mixed() As Object
+            Return DBNull.Value
         End Function
 
         Protected Sub SetValue(ByVal name As String, ByVal v As Object)
@@ -328,13 +337,87 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Validation
+        Inherits CellFormat
+
+        Public Sub New(Optional ByVal targets As IEnumerable(Of Validation) = Nothing)
+            MyBase.New(targets)
+        End Sub
+
+        'セルごとに違う入力規則は読めない
+        Protected Overrides Function Mixed() As Object
+            Throw New COMException("アプリケーション定義またはオブジェクト定義のエラーです。", &H800A03EC)
+        End Function
+
         Public Property Type As XlDVType
-        Public Property AlertStyle As XlDVAlertStyle = XlDVAlertStyle.xlValidAlertStop
-        Public Property [Operator] As XlFormatConditionOperator = XlFormatConditionOperator.xlBetween
-        Public Property Formula1 As String = ""
-        Public Property ErrorTitle As String = ""
-        Public Property ErrorMessage As String = ""
-        Public Property ShowInput As Boolean = True
-        Public Property ShowError As Boolean = True
+            Get
+                Return GetValue("Type", XlDVType.xlValidateInputOnly)
+            End Get
+            Set(ByVal v As XlDVType)
+                SetValue("Type", v)
+            End Set
+        End Property
+
+        Public Property AlertStyle As XlDVAlertStyle
+            Get
+                Return GetValue("AlertStyle", XlDVAlertStyle.xlValidAlertStop)
+            End Get
+            Set(ByVal v As XlDVAlertStyle)
+                SetValue("AlertStyle", v)
+            End Set
+        End Property
+
+        Public Property [Operator] As XlFormatConditionOperator
+            Get
+                Return GetValue("Operator", XlFormatConditionOperator.xlBetween)
+            End Get
+            Set(ByVal v As XlFormatConditionOperator)
+                SetValue("Operator", v)
+            End Set
+        End Property
+
+        Public Property Formula1 As String
+            Get
+                Return GetValue("Formula1", "")
+            End Get
+            Set(ByVal v As String)
+                SetValue("Formula1", v)
+            End Set
+        End Property
+
+        Public Property ErrorTitle As String
+            Get
+                Return GetValue("ErrorTitle", "")
+            End Get
+            Set(ByVal v As String)
+                SetValue("ErrorTitle", v)
+            End Set
+        End Property
+
+        Public Property ErrorMessage As String
+            Get
+                Return GetValue("ErrorMessage", "")
+            End Get
+            Set(ByVal v As String)
+                SetValue("ErrorMessage", v)
+            End Set
+        End Property
+
+        Public Property ShowInput As Boolean
+            Get
+                Return GetValue("ShowInput", True)
+            End Get
+            Set(ByVal v As Boolean)
+                SetValue("ShowInput", v)
+            End Set
+        End Property
+
+        Public Property ShowError As Boolean
+            Get
+                Return GetValue("ShowError", True)
+            End Get
+            Set(ByVal v As Boolean)
+                SetValue("ShowError", v)
+            End Set
+        End Property
     End Class
 End Namespace

@@ -9,14 +9,14 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly RowHeights As New Dictionary(Of Integer, Double)
         Private _password As String
         Public ReadOnly Property ProtectContents As Boolean
-        Public Property ProtectDrawingObjects As Boolean
-        Public Property ProtectScenarios As Boolean
+        Public ReadOnly Property ProtectDrawingObjects As Boolean
+        Public ReadOnly Property ProtectScenarios As Boolean
         Public Property ProtectionMode As Boolean
         Public ReadOnly Property Protection As New Protection
         Public ReadOnly Property Shapes As New ItemList(Of Shape)
         Public ReadOnly Property ChartObjects As New ItemList(Of ChartObject)
         Public ReadOnly Property CheckBoxes As New ItemList(Of CheckBox)
-        Public ReadOnly Property DropDowns As New ItemList(Of DropDown)
+        Public ReadOnly Property DropDowns As New DropDowns(Me)
         Public ReadOnly Property Spinners As New ItemList(Of Spinner)
         Public ReadOnly Property Buttons As New ItemList(Of Button)
         Public ReadOnly Property PivotTables As New ItemList(Of PivotTable)
@@ -54,15 +54,20 @@ Namespace Microsoft.Office.Interop.Excel
             Return 13.5
         End Function
 
+        '図形とシナリオも保護する（Excel の既定）
         Public Sub Protect(Optional ByVal Password As String = "")
             _password = Password
             _ProtectContents = True
+            _ProtectDrawingObjects = True
+            _ProtectScenarios = True
         End Sub
 
         '保護したときのパスワードでだけ解除できる
         Public Sub Unprotect(Optional ByVal Password As String = "")
             If ProtectContents AndAlso Password <> _password Then Throw New COMException("パスワードが正しくありません。", &H800A03EC)
             _ProtectContents = False
+            _ProtectDrawingObjects = False
+            _ProtectScenarios = False
         End Sub
 
         '元に戻す履歴は持たない
@@ -104,9 +109,18 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class ControlFormat
-        Public Property _Default As Object
         Public Property Value As Object
         Public Property Max As Integer
+
+        '既定のメンバー（Value と同じ）
+        Public Property _Default As Object
+            Get
+                Return Value
+            End Get
+            Set(ByVal v As Object)
+                Value = v
+            End Set
+        End Property
     End Class
 
     Public Class ChartObject
@@ -125,8 +139,22 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property _Default As Object
     End Class
 
+    'シートのドロップダウン
+    Public Class DropDowns
+        Inherits ItemList(Of DropDown)
+        Private ReadOnly sheet As Worksheet
+
+        Friend Sub New(ByVal sheet As Worksheet)
+            Me.sheet = sheet
+        End Sub
+
+        Public Overloads Function Add(ByVal Left As Double, ByVal Top As Double, ByVal Width As Double, ByVal Height As Double) As DropDown
+            Return Add(New DropDown(sheet) With {.Left = Left, .Top = Top})
+        End Function
+    End Class
+
     Public Class DropDown
-        Private ReadOnly items As New List(Of String)
+        Private ReadOnly sheet As Worksheet
         Public Property Name As String
         Public Property ListFillRange As String = ""
         Public Property LinkedCell As String = ""
@@ -134,15 +162,18 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Left As Double
         Public Property TopLeftCell As Range
 
+        Friend Sub New(ByVal sheet As Worksheet)
+            Me.sheet = sheet
+        End Sub
+
+        '入力範囲（「シート名!」を付けてもよい）のセルの文字列
         Public ReadOnly Property List(ByVal Index As Integer) As String
             Get
-                Return items(Index - 1)
+                Dim parts As String() = ListFillRange.Split("!"c)
+                Dim ws As Worksheet = If(parts.Length = 1, sheet, sheet.Parent.Worksheets(parts(0).Trim("'"c)))
+                Return ws.Range(parts.Last).CellList(Index - 1).Text
             End Get
         End Property
-
-        Public Sub AddItem(ByVal Text As String)
-            items.Add(Text)
-        End Sub
     End Class
 
     Public Class Spinner

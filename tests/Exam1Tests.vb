@@ -24,10 +24,15 @@ Public Class Exam1Tests
     End Sub
 
     <Fact>
-    Public Sub SheetProtectionFailsWhenMoreCellsAreUnlocked()
+    Public Sub SheetProtectionFailsWhenOtherCellsAreUnlocked()
         OpenBook("ex01-01.xlsx")
         Dim ws = MyApp.Worksheets(1)
         ws.Range("D4:D24").Locked = False
+        ws.Protect("1122")
+        Assert.False(Grade(0))
+        'D23 だけロックされたまま
+        ws.Range("D4:D24").Locked = True
+        ws.Range("D4:D22").Locked = False
         ws.Protect("1122")
         Assert.False(Grade(0))
     End Sub

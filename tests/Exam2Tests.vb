@@ -56,4 +56,39 @@ Public Class Exam2Tests
         wb.CustomDocumentProperties.Add("請求日付", True, Microsoft.Office.Core.MsoDocProperties.msoPropertyTypeDate, #10/3/2011#, "請求日")
         Assert.True(Grade(21))
     End Sub
+    'リストの入力規則は A4:A22 のすべてのセルに
+    <Fact>
+    Public Sub ListValidationOnTheWholeRange()
+        OpenBook("ex02-06.xlsx")
+        Dim ws = MyApp.Worksheets(1)
+        With ws.Range("A4:A21").Validation
+            .Type = XlDVType.xlValidateList
+            .AlertStyle = XlDVAlertStyle.xlValidAlertWarning
+            .Formula1 = "=$H$4:$H$12"
+            .ErrorTitle = "エラー"
+            .ErrorMessage = "リストから選択してください。"
+        End With
+        Assert.False(Grade(5))
+        With ws.Range("A4:A22").Validation
+            .Type = XlDVType.xlValidateList
+            .AlertStyle = XlDVAlertStyle.xlValidAlertWarning
+            .Formula1 = "=$H$4:$H$12"
+            .ErrorTitle = "エラー"
+            .ErrorMessage = "リストから選択してください。"
+        End With
+        Assert.True(Grade(5))
+    End Sub
+
+    '参照元・参照先のトレース矢印：その先に矢印がなければセル自身
+    <Fact>
+    Public Sub TracerArrowsEndAtTheCellItself()
+        OpenBook("ex02-16.xlsx")
+        Assert.False(Grade(15))
+        Dim ws = MyApp.ActiveSheet
+        ws.Range("E8").PrecedentArrows.Add(ws.Range("D8"))
+        ws.Range("D8").PrecedentArrows.Add(ws.Range("C18"))
+        Assert.False(Grade(15))
+        ws.Range("D8").PrecedentArrows.Add(ws.Range("C8"))
+        Assert.True(Grade(15))
+    End Sub
 End Class

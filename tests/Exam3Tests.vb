@@ -36,6 +36,11 @@ Public Class Exam3Tests
         Assert.True(Grade(7))
         Assert.True(CBool(ws.Range("C4").Font.Italic))
         MyApp.Macros("性別") = Sub()
+                                 MyApp.ActiveSheet.Range("C4:C18").Font.Italic = True
+                                 AddWomanFormat(MyApp.Selection)
+                             End Sub
+        Assert.False(Grade(7))
+        MyApp.Macros("性別") = Sub()
                                  MyApp.ActiveSheet.Range("C4:C20").Font.Italic = True
                                  AddWomanFormat(MyApp.Selection)
                              End Sub
@@ -62,5 +67,34 @@ Public Class Exam3Tests
         Assert.False(Grade(1))
         SaveBookPart("ex03-02.xlsm", "userCustomization/customUI.xml", Encoding.UTF8.GetBytes("<mso:ribbon><mso:qat><mso:button onAction=""順位並べ替え""/></mso:qat></mso:ribbon>"))
         Assert.True(Grade(1))
+    End Sub
+    'コンボ ボックスのリストは入力範囲のセルから
+    <Fact>
+    Public Sub ComboBoxFilledFromRange()
+        Dim ws = OpenBook("ex03-05.xlsx").Worksheets(1)
+        ws.Name = "タイム"
+        Dim names = {"佐藤高志", "井上幸一", "太田彰", "相川春樹", "宮下健二"}
+        For i = 0 To 4
+            ws.Cells(4 + i, 2).Value = names(i)
+        Next
+        Assert.False(Grade(4))
+        Dim combo = ws.DropDowns.Add(51.25, 149.5, 100, 18)
+        combo.TopLeftCell = ws.Range("B11")
+        combo.LinkedCell = "$C$13"
+        combo.ListFillRange = "$B$5:$B$8"
+        Assert.False(Grade(4))
+        combo.ListFillRange = "$B$4:$B$8"
+        Assert.True(Grade(4))
+    End Sub
+
+    '既定のままのシートの保護（図形とシナリオも保護される）
+    <Fact>
+    Public Sub SheetProtectedWithDefaults()
+        Dim ws = OpenBook("ex03-30.xlsm").Worksheets(1)
+        ws.Name = "ボウリング"
+        ws.Range("D4:E19").Locked = False
+        Assert.False(Grade(29))
+        ws.Protect()
+        Assert.True(Grade(29))
     End Sub
 End Class

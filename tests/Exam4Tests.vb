@@ -33,7 +33,18 @@ Public Class Exam4Tests
         spin.ControlFormat.Value = 3
         ws.Range("B20").Value = 3
         Assert.False(Grade(27))
-        ws.Range("B20").NumberFormatLocal = "0""月"""
+        ws.Range("B20").NumberFormatLocal = "G/標準""月"""
         Assert.True(Grade(27))
+    End Sub
+    'チェック ボックス「振り込み」はオン（既定のメンバーは値）
+    <Fact>
+    Public Sub CheckBoxChecked()
+        Dim ws = OpenBook("ex04-09.xlsx").Worksheets(1)
+        ws.Name = "注文明細"
+        Dim box = ws.Shapes.Add(New Shape With {.Type = Microsoft.Office.Core.MsoShapeType.msoFormControl, .AlternativeText = "振り込み"})
+        box.ControlFormat.Value = -4146
+        Assert.False(Grade(8))
+        box.ControlFormat.Value = 1
+        Assert.True(Grade(8))
     End Sub
 End Class

@@ -17,12 +17,11 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Selection As Range
         'ブックに記録されたマクロ（名前で Run から実行する）
         Public ReadOnly Macros As New Dictionary(Of String, Action)(StringComparer.OrdinalIgnoreCase)
-        '保存時のパスワード（読み取り、書き込み）：ファイルのフルパスごと
+        '保存時のパスワード（読み取り、書き込み）と保存した時刻：ファイルのフルパスごと。その後に置き換わったファイルには付かない
         Friend ReadOnly SavedPasswords As New Dictionary(Of String, String())(StringComparer.OrdinalIgnoreCase)
 
         Public Sub New()
             Workbooks = New Workbooks(Me)
-            Windows.Add(New Window(Me))
             CommandBars.Add(New Microsoft.Office.Core.CommandBar With {.Name = "Watch Window"})
         End Sub
 
@@ -75,22 +74,27 @@ Namespace Microsoft.Office.Interop.Excel
             Me.app = app
         End Sub
 
-        'ファイル名のブックを開く（中身は読まない）。保存時のパスワードに合わないと失敗する
+        'ファイル名のブックをウィンドウに開く（中身は読まない）。保存時のパスワードに合わないと失敗する
         Public Function Open(ByVal Filename As String, Optional ByVal UpdateLinks As Object = Nothing, Optional ByVal [ReadOnly] As Object = False, _
                              Optional ByVal Format As Object = Nothing, Optional ByVal Password As Object = "", Optional ByVal WriteResPassword As Object = "") As Workbook
             If Not IO.File.Exists(Filename) Then Throw New COMException("'" & Filename & "' が見つかりません。", &H800A03EC)
             Dim pw As String() = Nothing
-            If app.SavedPasswords.TryGetValue(IO.Path.GetFullPath(Filename), pw) Then
+            If app.SavedPasswords.TryGetValue(IO.Path.GetFullPath(Filename), pw) AndAlso pw(2) = IO.File.GetLastWriteTimeUtc(Filename).Ticks.ToString Then
                 If pw(0) <> "" AndAlso CStr(Password) <> pw(0) Then Throw New COMException("パスワードが正しくありません。", &H800A03EC)
                 If pw(1) <> "" AndAlso Not CBool([ReadOnly]) AndAlso CStr(WriteResPassword) <> pw(1) Then Throw New COMException("パスワードが正しくありません。", &H800A03EC)
             End If
             Dim wb As New Workbook(app) With {.FullName = IO.Path.GetFullPath(Filename)}
             wb.Worksheets.Add()
+            app.Windows.Add(New Window(app))
             Return Add(wb)
         End Function
 
+        'すべてのブックを閉じる。ブックのウィンドウ、ウォッチ、マクロもなくなる
         Public Sub Close()
             List.Clear()
+            app.Windows.Clear()
+            app.Watches.Clear()
+            app.Macros.Clear()
         End Sub
     End Class
 

@@ -37,6 +37,10 @@ Namespace Microsoft.Office.Interop.Excel
             Return item
         End Function
 
+        Public Sub Clear()
+            List.Clear()
+        End Sub
+
         Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
             Return List.GetEnumerator()
         End Function

@@ -72,7 +72,7 @@ Namespace Microsoft.Office.Interop.Excel
             Saved = True
         End Sub
 
-        '保存先にファイルを書く（元のファイルがあればその写し）。パスワードは次に開くときに確かめる
+        '保存先にファイルを書く（元のファイルがあればその写し）。パスワードは次に開くときに確かめる（このときのファイルなら）
         Public Sub SaveAs(ByVal Filename As String, Optional ByVal FileFormat As Object = Nothing, Optional ByVal Password As String = Nothing, Optional ByVal WriteResPassword As String = Nothing)
             If Password IsNot Nothing Then Me.Password = Password
             If WriteResPassword IsNot Nothing Then WritePassword = WriteResPassword
@@ -82,7 +82,8 @@ Namespace Microsoft.Office.Interop.Excel
             Else
                 IO.File.WriteAllBytes(path, New Byte() {})
             End If
-            App.SavedPasswords(path) = New String() {Me.Password, WritePassword}
+            IO.File.SetLastWriteTimeUtc(path, DateTime.UtcNow)
+            App.SavedPasswords(path) = New String() {Me.Password, WritePassword, IO.File.GetLastWriteTimeUtc(path).Ticks.ToString}
             FullName = path
             Saved = True
         End Sub

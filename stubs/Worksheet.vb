@@ -376,10 +376,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Overloads Function Add(ByVal Key As Range, Optional ByVal SortOn As XlSortOn = XlSortOn.xlSortOnValues, Optional ByVal Order As XlSortOrder = XlSortOrder.xlAscending) As SortField
             Return Add(New SortField With {.Key = Key, .SortOn = SortOn, .Order = Order})
         End Function
-
-        Public Sub Clear()
-            List.Clear()
-        End Sub
     End Class
 
     Public Class SortField

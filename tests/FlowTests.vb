@@ -1,3 +1,5 @@
+Imports Microsoft.Office.Interop.Excel
+
 ''' <summary>
 ''' 試験の流れ：開始、問題ごとの採点と前後処理、結果の表示（フォームのボタンから）。
 ''' </summary>
@@ -56,6 +58,55 @@ Public Class FlowTests
             f.btnNext.PerformClick()
             Assert.False(File.Exists(docs & "\売上.accdb"))
             Assert.False(File.Exists(docs & "\My Data Sources\売上 (1).odc"))
+        End Using
+    End Sub
+    '第1回の問題29でパスワードを付けて保存したブックは後処理で消える。続く第2回の問題18は同じ名前の自分のブックを開ける
+    <Fact>
+    Public Sub PasswordsGoWithTheSavedFile()
+        Using f As New MainForm()
+            f.Show()
+            SourceDir = TempFolder()
+            File.WriteAllBytes(SourceDir & "ex01-29.xlsx", New Byte() {})
+            File.WriteAllBytes(SourceDir & "1年1組名簿.xlsx", New Byte() {})
+            f.btnStart.PerformClick()
+            For i = 1 To 28
+                f.btnNext.PerformClick()
+            Next
+            MyApp.ActiveWorkbook.SaveAs(docs & "\1年1組名簿.xlsx", Password:="read", WriteResPassword:="write")
+            f.btnNext.PerformClick()
+            f.btnNext.PerformClick()
+            Assert.Equal("問題 29　○", f.txtResult.Lines(28))
+            f.lstKai.SelectedIndex = 1
+            f.btnStart.PerformClick()
+            For i = 1 To 17
+                f.btnNext.PerformClick()
+            Next
+            Assert.Equal("1年1組名簿.xlsx", MyApp.ActiveWorkbook.Name)
+        End Using
+    End Sub
+
+    '第5回を続けて2度受ける：問題2のウォッチはブックを閉じるとなくなり、2度目も正解
+    <Fact>
+    Public Sub WatchesGoWithTheClosedBooks()
+        Using f As New MainForm()
+            f.Show()
+            SourceDir = TempFolder()
+            File.WriteAllBytes(SourceDir & "ex05-02.xlsx", New Byte() {})
+            f.lstKai.SelectedIndex = 4
+            For take = 1 To 2
+                f.btnStart.PerformClick()
+                f.btnNext.PerformClick()
+                Dim wb = MyApp.ActiveWorkbook
+                wb.Worksheets(1).Name = "注文明細"
+                wb.Worksheets.Add().Name = "割引率"
+                wb.Worksheets("割引率").Range("A5").Value = 4
+                MyApp.Watches.Add(New Watch With {.Source = wb.Worksheets("注文明細").Range("F20")})
+                MyApp.CommandBars("Watch Window").Visible = True
+                For i = 2 To 30
+                    f.btnNext.PerformClick()
+                Next
+                Assert.Equal("問題 2　○", f.txtResult.Lines(1))
+            Next
         End Using
     End Sub
 End Class

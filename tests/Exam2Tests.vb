@@ -61,14 +61,6 @@ Public Class Exam2Tests
     Public Sub ListValidationOnTheWholeRange()
         OpenBook("ex02-06.xlsx")
         Dim ws = MyApp.Worksheets(1)
-        With ws.Range("A4:A21").Validation
-            .Type = XlDVType.xlValidateList
-            .AlertStyle = XlDVAlertStyle.xlValidAlertWarning
-            .Formula1 = "=$H$4:$H$12"
-            .ErrorTitle = "エラー"
-            .ErrorMessage = "リストから選択してください。"
-        End With
-        Assert.False(Grade(5))
         With ws.Range("A4:A22").Validation
             .Type = XlDVType.xlValidateList
             .AlertStyle = XlDVAlertStyle.xlValidAlertWarning
@@ -77,6 +69,9 @@ Public Class Exam2Tests
             .ErrorMessage = "リストから選択してください。"
         End With
         Assert.True(Grade(5))
+        'A22 だけ入力規則がない
+        ws.Range("A22").Validation.Type = XlDVType.xlValidateInputOnly
+        Assert.False(Grade(5))
     End Sub
 
     '参照元・参照先のトレース矢印：その先に矢印がなければセル自身

@@ -63,6 +63,7 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Enum XlFormatConditionType
         xlCellValue = 1
+        xlTop10 = 5
         xlTextString = 9
     End Enum
 

@@ -15,7 +15,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private _locked As Boolean = True
         Private _validation As Validation
         Private _errors As ItemList(Of [Error])
-        Public Property NumberFormatLocal As String = "G/標準"
+        Private _numberFormatLocal As String = "G/標準"
         Public Property VerticalAlignment As XlVAlign = XlVAlign.xlVAlignBottom
         Private ReadOnly _interior As New Interior
         Private ReadOnly _font As New Font
@@ -103,7 +103,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If Not IsCell Then Return First.Text
                 If _text IsNot Nothing Then Return _text
                 If _value Is Nothing Then Return ""
-                If IsNumeric(_value) AndAlso Not TypeOf _value Is String Then Return CDbl(_value).ToString(NumberFormatLocal.Replace("G/標準", """" & Math.Abs(CDbl(_value)).ToString() & """"))
+                If IsNumeric(_value) AndAlso Not TypeOf _value Is String Then Return CDbl(_value).ToString(_numberFormatLocal.Replace("G/標準", """" & Math.Abs(CDbl(_value)).ToString() & """"))
                 Return CStr(_value)
             End Get
             Set(ByVal t As String)
@@ -115,16 +115,28 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        'すべて同じならその値、混在なら Null（DBNull）
+        'セルの値が、すべて同じならその値、混在なら Null（DBNull）
+        Private Function CommonValue(Of T)(ByVal cellValue As Func(Of Range, T)) As Object
+            Dim vals = CellList.Select(cellValue).Distinct().ToList()
+            If vals.Count = 1 Then Return vals(0)
+            Return DBNull.Value
+        End Function
+
         Public Property Locked As Object
             Get
-                If IsCell Then Return _locked
-                Dim vals = CellList.Select(Function(c) c._locked).Distinct().ToList()
-                If vals.Count = 1 Then Return vals(0)
-                Return DBNull.Value
+                Return CommonValue(Function(c) c._locked)
             End Get
             Set(ByVal v As Object)
                 For Each c In CellList : c._locked = CBool(v) : Next
+            End Set
+        End Property
+
+        Public Property NumberFormatLocal As Object
+            Get
+                Return CommonValue(Function(c) c._numberFormatLocal)
+            End Get
+            Set(ByVal v As Object)
+                For Each c In CellList : c._numberFormatLocal = CStr(v) : Next
             End Set
         End Property
 

@@ -1,5 +1,6 @@
 ' Stand-in for Excel: a workbook, its sheets in tab order, protection, sharing and properties.
 Imports Microsoft.Office.Core
+Imports System.Text.RegularExpressions
 
 Namespace Microsoft.Office.Interop.Excel
     Public Class Workbook
@@ -117,7 +118,9 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Overloads Function Add() As T
             Dim s As New T With {.Parent = book}
-            s.Name = If(TypeOf s Is Chart, "Chart", "Sheet") & (Count + 1).ToString
+            '名前は、ブックにある同じ種類の名前（Sheet1 など）の一番大きい番号の次
+            Dim prefix As String = If(TypeOf s Is Chart, "Chart", "Sheet")
+            s.Name = prefix & (book.SheetOrder.Select(Function(x) Regex.Match(x.Name, "^" & prefix & "(\d+)$")).Where(Function(m) m.Success).Select(Function(m) CInt(m.Groups(1).Value)).DefaultIfEmpty(0).Max() + 1).ToString
             book.SheetOrder.Add(s)
             List.Add(s)
             Return s

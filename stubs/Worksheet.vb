@@ -305,21 +305,131 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
     End Class
 
+    '条件付き書式の1つのルール。削除した後は、読み書きするとエラーになる
     Public Class FormatCondition
-        Public Property Type As XlFormatConditionType
+        Private _deleted As Boolean
+        Private ReadOnly _font As New Font
+        Private ReadOnly _interior As New Interior
+        Private _type As XlFormatConditionType
+        Private _operator As XlFormatConditionOperator
+        Private _formula1 As String = ""
+        Private _textOperator As XlContainsOperator
+        Private _text As String = ""
+        Private _priority As Integer = 1
+        Private _topBottom As Integer
+        Private _rank As Integer
         Public Property AppliesTo As Range
+
+        Private Sub CheckDeleted()
+            If _deleted Then Throw New COMException("オブジェクトは削除されています。", &H800A01A8)
+        End Sub
+
+        Public Property Type As XlFormatConditionType
+            Get
+                CheckDeleted()
+                Return _type
+            End Get
+            Set(ByVal v As XlFormatConditionType)
+                CheckDeleted()
+                _type = v
+            End Set
+        End Property
+
         Public Property [Operator] As XlFormatConditionOperator
-        Public Property Formula1 As String = ""
+            Get
+                CheckDeleted()
+                Return _operator
+            End Get
+            Set(ByVal v As XlFormatConditionOperator)
+                CheckDeleted()
+                _operator = v
+            End Set
+        End Property
+
+        Public Property Formula1 As String
+            Get
+                CheckDeleted()
+                Return _formula1
+            End Get
+            Set(ByVal v As String)
+                CheckDeleted()
+                _formula1 = v
+            End Set
+        End Property
+
         Public Property TextOperator As XlContainsOperator
-        Public Property Text As String = ""
-        Public Property Priority As Integer = 1
+            Get
+                CheckDeleted()
+                Return _textOperator
+            End Get
+            Set(ByVal v As XlContainsOperator)
+                CheckDeleted()
+                _textOperator = v
+            End Set
+        End Property
+
+        Public Property Text As String
+            Get
+                CheckDeleted()
+                Return _text
+            End Get
+            Set(ByVal v As String)
+                CheckDeleted()
+                _text = v
+            End Set
+        End Property
+
+        Public Property Priority As Integer
+            Get
+                CheckDeleted()
+                Return _priority
+            End Get
+            Set(ByVal v As Integer)
+                CheckDeleted()
+                _priority = v
+            End Set
+        End Property
+
         Public Property TopBottom As Integer
+            Get
+                CheckDeleted()
+                Return _topBottom
+            End Get
+            Set(ByVal v As Integer)
+                CheckDeleted()
+                _topBottom = v
+            End Set
+        End Property
+
         Public Property Rank As Integer
-        Public ReadOnly Property Font As New Font
-        Public ReadOnly Property Interior As New Interior
+            Get
+                CheckDeleted()
+                Return _rank
+            End Get
+            Set(ByVal v As Integer)
+                CheckDeleted()
+                _rank = v
+            End Set
+        End Property
+
+        Public ReadOnly Property Font As Font
+            Get
+                CheckDeleted()
+                Return _font
+            End Get
+        End Property
+
+        Public ReadOnly Property Interior As Interior
+            Get
+                CheckDeleted()
+                Return _interior
+            End Get
+        End Property
 
         Public Sub Delete()
+            CheckDeleted()
             AppliesTo.Sheet.FormatConditionList.Remove(Me)
+            _deleted = True
         End Sub
     End Class
 

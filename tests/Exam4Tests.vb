@@ -47,4 +47,15 @@ Public Class Exam4Tests
         box.ControlFormat.Value = 1
         Assert.True(Grade(8))
     End Sub
+
+    '詳細を表示した新しいシートは、名前のあるシートだけのブックでは Sheet1
+    <Fact>
+    Public Sub DrillDownOnNewSheetNamedSheet1()
+        Dim wb = OpenBook("ex04-30.xlsx")
+        wb.Worksheets(1).Name = "物件一覧"
+        Dim ws = wb.Worksheets.Add()
+        ws.Range("A1").Value = "ID" : ws.Range("A2").Value = 25 : ws.Range("A3").Value = 26
+        ws.Range("C1").Value = "駅名" : ws.Range("C2:C3").Value = "大崎"
+        Assert.True(Grade(29))
+    End Sub
 End Class

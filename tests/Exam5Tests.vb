@@ -39,4 +39,21 @@ Public Class Exam5Tests
         wb.Protect("abc", True, True)
         Assert.True(Grade(5))
     End Sub
+
+    '上位10項目の条件付き書式：採点は学習者のルールを削除してマクロ「ベスト10」で作り直す
+    <Fact>
+    Public Sub TopTenRuleRebuiltByMacro()
+        Dim ws = OpenBook("ex05-04.xlsx").Worksheets(1)
+        ws.Range("F4:F45").NumberFormatLocal = "\#,##0"
+        Dim topTen = Sub(r As Range)
+                         Dim f = r.FormatConditions.Add(XlFormatConditionType.xlTop10)
+                         f.TopBottom = 1 : f.Rank = 10
+                         f.Font.Color = 24832 : f.Interior.Color = 13561798
+                     End Sub
+        topTen(ws.Range("F4:F45"))
+        Assert.False(Grade(3))
+        topTen(ws.Range("F4:F45"))
+        MyApp.Macros("ベスト10") = Sub() topTen(MyApp.Selection)
+        Assert.True(Grade(3))
+    End Sub
 End Class

@@ -1,3 +1,5 @@
+Imports Excel = Microsoft.Office.Interop.Excel
+
 Public Class MainForm
     '試験中の回（行）と問題（0から）、各問題の正誤
     Private kai As Integer
@@ -114,6 +116,8 @@ Public Class MainForm
             Case 108
                 IO.File.Copy(SourceDir & info.BeforePara1 & info.BeforePara2, GetFolderPath(CSIDL_PERSONAL) & "\" & info.BeforePara2, True)
                 IO.File.Copy(SourceDir & info.BeforePara1 & info.BeforePara3, GetFolderPath(CSIDL_PERSONAL) & "\" & info.BeforePara3, True)
+            Case Else
+                SetCalculation(info.BeforeQuestion)
         End Select
     End Sub
 
@@ -125,6 +129,28 @@ Public Class MainForm
                 Kill(info.AfterPara2)
             Case 100
                 MyApp.CommandBars(info.AfterPara1).Visible = False
+            Case Else
+                SetCalculation(info.AfterQuestion)
+        End Select
+    End Sub
+
+    '計算の設定（Excel の設定で、ブックのものではないので、後の問題にも残る）
+    Private Sub SetCalculation(ByVal code As Short)
+        Select Case code
+            Case 160, 162
+                '手動で計算する
+                MyApp.Calculation = Excel.XlCalculation.xlCalculationManual
+            Case 159, 166
+                '既定：自動で計算し、保存する前に再計算する
+                MyApp.Calculation = Excel.XlCalculation.xlCalculationAutomatic
+                MyApp.CalculateBeforeSave = True
+            Case 161, 167
+                '既定：反復計算をしない（最大 100 回）
+                MyApp.Iteration = False
+                MyApp.MaxIterations = 100
+            Case 169
+                '既定：エラー インジケーターの色は自動
+                MyApp.ErrorCheckingOptions.IndicatorColorIndex = Excel.Constants.xlAutomatic
         End Select
     End Sub
 End Class

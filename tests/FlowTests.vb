@@ -109,4 +109,56 @@ Public Class FlowTests
             Next
         End Using
     End Sub
+
+    '計算の設定は Excel のもので後の問題にも残る：問題の前処理・後処理が設定し、既定に戻す
+    <Fact>
+    Public Sub CalculationSettingsSetAndRestoredAroundTheirTasks()
+        Using f As New MainForm()
+            f.Show()
+            SourceDir = TempFolder()
+            For Each book In {"ex05-08.xlsx", "ex01-18.xlsx", "ex02-19.xlsx", "ex04-25.xlsx"}
+                File.WriteAllBytes(SourceDir & book, New Byte() {})
+            Next
+            '回（0から）を受け、問題 task で work をして、その問題の○×を返す
+            Dim take = Function(kai As Integer, task As Integer, work As Action) As String
+                           f.lstKai.SelectedIndex = kai
+                           f.btnStart.PerformClick()
+                           For i = 1 To task - 1 : f.btnNext.PerformClick() : Next
+                           work()
+                           For i = task To 30 : f.btnNext.PerformClick() : Next
+                           Return f.txtResult.Lines(task - 1)
+                       End Function
+            '第5回の問題8のブック（会費計算の A3:F8）
+            Dim fillBook = Sub()
+                               Dim ws = MyApp.Worksheets(1)
+                               ws.Name = "会費計算"
+                               Dim rows = {"出金,,,入金,※会場収容人数：最大50人,", "会場使用料,50000,,会費,人数,合計", "飲食代,105000,,5000,35,175000",
+                                           "ゲーム景品,15000,,,,", "雑費,5000,,,,", "出費合計,175000,,,,"}
+                               For r = 0 To 5
+                                   Dim cells = rows(r).Split(","c)
+                                   For c = 0 To 5
+                                       If cells(c) <> "" Then ws.Cells(r + 3, c + 1).Value = If(IsNumeric(cells(c)), CInt(cells(c)).ToString("#,##0"), cells(c))
+                                   Next
+                               Next
+                           End Sub
+            Assert.Equal("問題 8　○", take(4, 8, Sub()
+                                                   fillBook()
+                                                   MyApp.Iteration = True
+                                                   MyApp.MaxIterations = 50
+                                               End Sub))
+            Assert.Equal("問題 18　○", take(0, 18, Sub()
+                                                    MyApp.Calculation = XlCalculation.xlCalculationManual
+                                                    MyApp.CalculateBeforeSave = False
+                                                    MyApp.ActiveSheet.Range("I20").Value = 3475
+                                                End Sub))
+            Assert.Equal("問題 8　×", take(4, 8, fillBook))
+            Assert.Equal("問題 19　×", take(1, 19, Sub()
+                                                End Sub))
+            Assert.Equal("問題 25　○", take(3, 25, Sub()
+                                                    MyApp.ActiveSheet.Range("C7").Value = 90
+                                                    MyApp.ActiveSheet.Range("I20").Value = 3509
+                                                End Sub))
+            Assert.Equal(XlCalculation.xlCalculationAutomatic, MyApp.Calculation)
+        End Using
+    End Sub
 End Class

@@ -9,7 +9,6 @@ Namespace Microsoft.Office.Interop.Excel
         xlLineMarkers = 65
         xl3DColumn = -4100
         xlCombination = -4111
-        xlAutomatic = -4105
     End Enum
 
     Public Enum Constants

@@ -375,12 +375,10 @@ Module Answer1
         Dim myFormula As String
         Q1 = True
         myFormula = MyApp.Worksheets(1).Range("G9").Formula.ToString
-        ' The result is reset so that only one of the four spellings below can pass. A fully
-        ' relative divisor is accepted too.
+        ' The result is reset so that only one of the two spellings below can pass. The divisor's
+        ' row must stay fixed when the formula is copied down.
         Q1 = False
-        If myFormula = "=F9/F10" Then Q1 = True
         If myFormula = "=F9/$F$10" Then Q1 = True
-        If myFormula = "=F9/$F10" Then Q1 = True
         If myFormula = "=F9/F$10" Then Q1 = True
     End Function
     ''-------------------------------------------

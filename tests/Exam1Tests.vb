@@ -63,6 +63,19 @@ Public Class Exam1Tests
         Assert.False(Grade(7))
     End Sub
 
+    'G9 の除数 F10 は行を固定した参照でなければ、下へのコピーで外れる
+    <Fact>
+    Public Sub DivisorInG9KeepsItsRowWhenCopiedDown()
+        OpenBook("ex01-11.xlsx")
+        Dim g9 = MyApp.Worksheets(1).Range("G9")
+        g9.Formula = "=F9/F10"
+        Assert.False(Grade(10))
+        g9.Formula = "=F9/$F10"
+        Assert.False(Grade(10))
+        g9.Formula = "=F9/$F$10"
+        Assert.True(Grade(10))
+    End Sub
+
     '読み取り・書き込みパスワードを付けて「1年1組名簿.xlsx」として保存する
     <Fact>
     Public Sub BookSavedWithReadAndWritePasswords()

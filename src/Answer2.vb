@@ -145,8 +145,8 @@ Module Answer2
 
                 End If
 
-                System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
             End If
+            System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
         End If
 
     End Function

@@ -120,9 +120,8 @@ Module Answer3
             Dim lPosition5 = CheckValue.IndexOf(keystring5, lPosition3 + 5)
             If lPosition5 > 0 Then Q1 = False
 
-            ' The extraction folder is deleted only on this path.
-            System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
         End If
+        System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
 
     End Function
 
@@ -465,6 +464,7 @@ Module Answer3
     End Function
     Private Function CheckQ313() As Boolean
         Dim CheckFile As String
+        Dim CheckBook As Excel.Workbook = Nothing
         On Error Resume Next
         ' Sheet protection on the first worksheet fails the check before any file is written.
         Q1 = True
@@ -483,15 +483,16 @@ Module Answer3
         Q1 = False
         ' If the file opens with an arbitrary password, it has no open password, and the result
         ' stays False.
-        MyApp.Workbooks.Open(Filename:=CheckFile, ReadOnly:=True, Password:="ANY1234")
+        CheckBook = MyApp.Workbooks.Open(Filename:=CheckFile, ReadOnly:=True, Password:="ANY1234")
         GoTo CleanUp
 
 PasswordOne:
+        On Error GoTo -1
         On Error GoTo ELSEPassword
         Q1 = False
         ' The jump lands here only when the first open failed. Only this password opening the copy
         ' sets True.
-        MyApp.Workbooks.Open(Filename:=CheckFile, ReadOnly:=True, Password:="1234")
+        CheckBook = MyApp.Workbooks.Open(Filename:=CheckFile, ReadOnly:=True, Password:="1234")
         Q1 = True
         GoTo CleanUp
 
@@ -499,7 +500,10 @@ ELSEPassword:
         Q1 = False
 
 CleanUp:
+        On Error GoTo -1
         On Error Resume Next
+        ' The reopened copy is closed first, so that it can be deleted.
+        CheckBook.Close(SaveChanges:=False)
         Kill(CheckFile)
     End Function
     Private Function CheckQ314() As Boolean

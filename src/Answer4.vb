@@ -1205,8 +1205,8 @@ L0:
             If (p3 - p2) > 51 Then Q1 = False
             If ValueStr.IndexOf(Keyword5, p3 + 5) > 0 Then Q1 = False
 
-            System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
         End If
+        System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
 
     End Function
 

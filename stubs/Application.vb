@@ -89,6 +89,13 @@ Namespace Microsoft.Office.Interop.Excel
             Return Add(wb)
         End Function
 
+        'ブックを1つ閉じる。開いたときのウィンドウもなくなる
+        Friend Sub Remove(ByVal wb As Workbook)
+            Dim i As Integer = List.IndexOf(wb)
+            List.RemoveAt(i)
+            app.Windows.RemoveAt(i)
+        End Sub
+
         'すべてのブックを閉じる。ブックのウィンドウ、ウォッチ、マクロもなくなる
         Public Sub Close()
             List.Clear()

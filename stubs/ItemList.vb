@@ -37,6 +37,10 @@ Namespace Microsoft.Office.Interop.Excel
             Return item
         End Function
 
+        Friend Sub RemoveAt(ByVal index As Integer)
+            List.RemoveAt(index)
+        End Sub
+
         Public Sub Clear()
             List.Clear()
         End Sub

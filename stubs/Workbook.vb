@@ -73,6 +73,11 @@ Namespace Microsoft.Office.Interop.Excel
             Saved = True
         End Sub
 
+        '保存せずに閉じる
+        Public Sub Close(Optional ByVal SaveChanges As Object = False)
+            App.Workbooks.Remove(Me)
+        End Sub
+
         '保存先にファイルを書く（元のファイルがあればその写し）。パスワードは次に開くときに確かめる（このときのファイルなら）
         Public Sub SaveAs(ByVal Filename As String, Optional ByVal FileFormat As Object = Nothing, Optional ByVal Password As String = Nothing, Optional ByVal WriteResPassword As String = Nothing)
             If Password IsNot Nothing Then Me.Password = Password

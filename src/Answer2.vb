@@ -98,9 +98,9 @@ Module Answer2
             ' workbook, including its toolbar customization.
             MyApp.Workbooks(QuestionFileName).Save()
 
-            DecompressFile(GetFolderPath(5) & "\" & QuestionFileName, GetFolderPath(5) & "\mostemp")
+            DecompressFile(GetFolderPath(CSIDL_PERSONAL) & "\" & QuestionFileName, GetFolderPath(CSIDL_PERSONAL) & "\mostemp")
             Dim section As String
-            section = ReadTextFile(GetFolderPath(5) & "\mostemp\userCustomization\CustomUI.xml")
+            section = ReadTextFile(GetFolderPath(CSIDL_PERSONAL) & "\mostemp\userCustomization\CustomUI.xml")
             Dim start1 As String
             Dim target1 As String
             Dim end1 As String
@@ -146,7 +146,7 @@ Module Answer2
                 End If
 
             End If
-            System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
+            System.IO.Directory.Delete(GetFolderPath(CSIDL_PERSONAL) & "\mostemp", True)
         End If
 
     End Function
@@ -565,7 +565,7 @@ CrackError:
 
         Q1 = True
         Dim cPath As String
-        cPath = GetFolderPath(5) & "\商品一覧XML.xml"
+        cPath = GetFolderPath(CSIDL_PERSONAL) & "\商品一覧XML.xml"
 
         If FileExist(cPath) <> True Then
 
@@ -929,8 +929,8 @@ CrackError:
 
         Dim ChartFilePath As String
         ' The template must have been saved under this exact file name in the charts folder below
-        ' GetFolderPath(26).
-        ChartFilePath = GetFolderPath(26) & "\Microsoft\Templates\charts\新規受注件数.crtx"
+        ' GetFolderPath(CSIDL_APPDATA).
+        ChartFilePath = GetFolderPath(CSIDL_APPDATA) & "\Microsoft\Templates\charts\新規受注件数.crtx"
 
         '指定パスにテンプレートファイルが格納されているかの確認'
         If FileExist(ChartFilePath) <> True Then

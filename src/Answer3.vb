@@ -94,9 +94,9 @@ Module Answer3
         Q1 = True
         MyApp.Workbooks(1).Save()
 
-        DecompressFile(GetFolderPath(5) & "\" & QuestionFileName, GetFolderPath(5) & "\mostemp")
+        DecompressFile(GetFolderPath(CSIDL_PERSONAL) & "\" & QuestionFileName, GetFolderPath(CSIDL_PERSONAL) & "\mostemp")
 
-        Dim CheckValue = ReadTextFile(GetFolderPath(5) & "\mostemp\userCustomization\CustomUI.xml")
+        Dim CheckValue = ReadTextFile(GetFolderPath(CSIDL_PERSONAL) & "\mostemp\userCustomization\CustomUI.xml")
         Const keystring1 As String = "<mso:ribbon>"
         Const keystring2 As String = "<mso:qat>"
         Const keystring3 As String = "onAction=""順位並べ替え"""
@@ -121,7 +121,7 @@ Module Answer3
             If lPosition5 > 0 Then Q1 = False
 
         End If
-        System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
+        System.IO.Directory.Delete(GetFolderPath(CSIDL_PERSONAL) & "\mostemp", True)
 
     End Function
 
@@ -351,18 +351,18 @@ Module Answer3
             MyApp.Workbooks(1).Save()
             ' The divisor after the first "/" must be $C$19 or C$19, so the row stays fixed when
             ' filled down. Row 6, for example, must contain "C6/$C$19".
-            DecompressFile(GetFolderPath(5) & "\" & QuestionFileName, GetFolderPath(5) & "\mostemp")
+            DecompressFile(GetFolderPath(CSIDL_PERSONAL) & "\" & QuestionFileName, GetFolderPath(CSIDL_PERSONAL) & "\mostemp")
 
             ' Precedents of G4 must be traced two levels: F4, then E4, then E4's range B4:D4. The
             ' dependents query on G4 must resolve to G4 itself.
-            Dim CheckValue = ReadTextFileSHIFTJIS(GetFolderPath(5) & "\mostemp\xl\vbaProject.bin")
+            Dim CheckValue = ReadTextFileSHIFTJIS(GetFolderPath(CSIDL_PERSONAL) & "\mostemp\xl\vbaProject.bin")
             ' Dollar signs are stripped, so absolute and relative H4:H19 both pass. The result
             ' must be 264.5.
             Const StrCheck As String = "性別"
             If CheckValue.IndexOf(StrCheck) < 0 Then Q1 = False
             ' The template must exist, and the active workbook's name must start with it, compared
             ' in lower case.
-            System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
+            System.IO.Directory.Delete(GetFolderPath(CSIDL_PERSONAL) & "\mostemp", True)
 
         End If
     End Function
@@ -468,7 +468,7 @@ Module Answer3
         On Error Resume Next
         ' Sheet protection on the first worksheet fails the check before any file is written.
         Q1 = True
-        CheckFile = GetFolderPath(5) & "\mostemp.xlsx"
+        CheckFile = GetFolderPath(CSIDL_PERSONAL) & "\mostemp.xlsx"
 
         If MyApp.Worksheets(1).ProtectContents Then
             Q1 = False
@@ -652,7 +652,7 @@ CleanUp:
     Private Function CheckQ321() As Boolean
         On Error Resume Next
         Q1 = True
-        Dim TemplateFile As String = GetFolderPath(5) & "\売上一覧.xltx"
+        Dim TemplateFile As String = GetFolderPath(CSIDL_PERSONAL) & "\売上一覧.xltx"
 
         If Not FileExist(TemplateFile) Then
             Q1 = False

@@ -417,14 +417,14 @@ Module Answer4
             ' VBA project part xl\vbaProject.bin is then read as Shift-JIS text and searched for
             ' the macro name.
             Call MyApp.Workbooks(1).Save()
-            Call DecompressFile(GetFolderPath(5) & "\" & QuestionFileName, GetFolderPath(5) & "\mostemp")
+            Call DecompressFile(GetFolderPath(CSIDL_PERSONAL) & "\" & QuestionFileName, GetFolderPath(CSIDL_PERSONAL) & "\mostemp")
             Dim ValueStr As String
-            ValueStr = ReadTextFileSHIFTJIS(GetFolderPath(5) & "\mostemp\xl\vbaProject.bin")
+            ValueStr = ReadTextFileSHIFTJIS(GetFolderPath(CSIDL_PERSONAL) & "\mostemp\xl\vbaProject.bin")
             Dim Keyword1 As String
             Keyword1 = "関東"
             If ValueStr.IndexOf(Keyword1) < 0 Then Q1 = False
             ' The mostemp folder is the same extraction path used by CheckQ413 and CheckQ423.
-            System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
+            System.IO.Directory.Delete(GetFolderPath(CSIDL_PERSONAL) & "\mostemp", True)
         End If
 
     End Function
@@ -771,9 +771,9 @@ Module Answer4
         'マクロの存在チェック
         If Q1 Then
             Call MyApp.Workbooks(1).Save()
-            Call DecompressFile(GetFolderPath(5) & "\" & QuestionFileName, GetFolderPath(5) & "\mostemp")
+            Call DecompressFile(GetFolderPath(CSIDL_PERSONAL) & "\" & QuestionFileName, GetFolderPath(CSIDL_PERSONAL) & "\mostemp")
             Dim ValueStr As String
-            ValueStr = ReadTextFileSHIFTJIS(GetFolderPath(5) & "\mostemp\xl\vbaProject.bin")
+            ValueStr = ReadTextFileSHIFTJIS(GetFolderPath(CSIDL_PERSONAL) & "\mostemp\xl\vbaProject.bin")
             Dim Keyword1 As String
             Dim Keyword2 As String
             ' The project must still hold the 関東 macro as well as the new 甲信越 one.
@@ -781,7 +781,7 @@ Module Answer4
             Keyword2 = "甲信越"
             If ValueStr.IndexOf(Keyword1) < 0 Then Q1 = False
             If ValueStr.IndexOf(Keyword2) < 0 Then Q1 = False
-            System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
+            System.IO.Directory.Delete(GetFolderPath(CSIDL_PERSONAL) & "\mostemp", True)
         End If
 
     End Function
@@ -1008,7 +1008,7 @@ Module Answer4
 
         Q1 = True
 
-        Dim FilePath As String = GetFolderPath(5) & "\集計表.xlsx"
+        Dim FilePath As String = GetFolderPath(CSIDL_PERSONAL) & "\集計表.xlsx"
         Dim BookOpenedBefore As Boolean
         Dim MyPassword As String = "1234"
         Dim str As String = ""
@@ -1173,10 +1173,10 @@ L0:
         ' The workbook is saved so that the user customization part inside the saved package
         ' reflects the quick access toolbar the learner set.
         Call MyApp.Workbooks(QuestionFileName).Save()
-        Call DecompressFile(GetFolderPath(5) & "\" & QuestionFileName, GetFolderPath(5) & "\mostemp")
+        Call DecompressFile(GetFolderPath(CSIDL_PERSONAL) & "\" & QuestionFileName, GetFolderPath(CSIDL_PERSONAL) & "\mostemp")
 
         Dim ValueStr As String
-        ValueStr = ReadTextFile(GetFolderPath(5) & "\mostemp\userCustomization\CustomUI.xml")
+        ValueStr = ReadTextFile(GetFolderPath(CSIDL_PERSONAL) & "\mostemp\userCustomization\CustomUI.xml")
 
         Dim Keyword1 As String = "<mso:ribbon>"
         Dim Keyword2 As String = "<mso:qat>"
@@ -1206,7 +1206,7 @@ L0:
             If ValueStr.IndexOf(Keyword5, p3 + 5) > 0 Then Q1 = False
 
         End If
-        System.IO.Directory.Delete(GetFolderPath(5) & "\mostemp", True)
+        System.IO.Directory.Delete(GetFolderPath(CSIDL_PERSONAL) & "\mostemp", True)
 
     End Function
 
@@ -1298,7 +1298,7 @@ L0:
 
         Q1 = True
 
-        If FileExist(GetFolderPath(5) & "\顧客情報最新.xml") = False Then
+        If FileExist(GetFolderPath(CSIDL_PERSONAL) & "\顧客情報最新.xml") = False Then
             Q1 = False
         Else
             ' The active workbook must be the 顧客情報最新 file, and an XML file of that name must exist

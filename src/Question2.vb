@@ -169,7 +169,7 @@ Module Question2
         ' The wildcard accepts the instructed name with its extension: 商品一覧XML.xml matches
         ' 商品一覧*.xml. Both tasks that use AfterQuestion 113, this one and ex02-13, pair it with a
         ' wildcard file path in AfterPara1.
-        ShikenInfo(bunCount, mondaiCount).QuestionInfo(0).AfterPara1 = GetFolderPath(5) & "\商品一覧*.xml"
+        ShikenInfo(bunCount, mondaiCount).QuestionInfo(0).AfterPara1 = GetFolderPath(CSIDL_PERSONAL) & "\商品一覧*.xml"
 
         mondaiCount += 1
         ShikenInfo(bunCount, mondaiCount).QuestionFile = "ex02-09.xlsx"
@@ -247,9 +247,10 @@ Module Question2
         ShikenInfo(bunCount, mondaiCount).QuestionInfo(0).Point1 = 1
         ShikenInfo(bunCount, mondaiCount).QuestionInfo(0).AfterQuestion = 113
         ' The pattern is cut to 新規受*, which still matches the instructed template name, since
-        ' 新規受注件数.crtx fits 新規受*.crtx. The part of the path below the folder from GetFolderPath(26)
-        ' is fixed text, so a template saved to any other subfolder produces no matching file.
-        ShikenInfo(bunCount, mondaiCount).QuestionInfo(0).AfterPara1 = GetFolderPath(26) & "\Microsoft\Templates\charts\新規受*.crtx"
+        ' 新規受注件数.crtx fits 新規受*.crtx. The part of the path below the folder from
+        ' GetFolderPath(CSIDL_APPDATA) is fixed text, so a template saved to any other subfolder
+        ' produces no matching file.
+        ShikenInfo(bunCount, mondaiCount).QuestionInfo(0).AfterPara1 = GetFolderPath(CSIDL_APPDATA) & "\Microsoft\Templates\charts\新規受*.crtx"
 
         mondaiCount += 1
         ShikenInfo(bunCount, mondaiCount).QuestionFile = "ex02-14.xlsx"

@@ -266,8 +266,9 @@ Module Answer1
             Q1 = False
         Else
             myShape = MyApp.Worksheets(1).Shapes.item(2)
-            ' The second shape must be of type 8 before its text, macro and position are checked.
-            If myShape.Type <> 8 Then
+            ' The second shape must be a form control before its text, macro and position are
+            ' checked.
+            If myShape.Type <> Microsoft.Office.Core.MsoShapeType.msoFormControl Then
                 Q1 = False
             Else
                 If myShape.AlternativeText <> "領収書押印" Then Q1 = False

@@ -956,7 +956,7 @@ CrackError:
                 Q1 = False
             End If
 
-            If currentChart.ChartType <> -4111 Then
+            If currentChart.ChartType <> Excel.XlChartType.xlCombination Then
                 Q1 = False
             End If
 
@@ -1376,7 +1376,7 @@ CrackError:
 
         Else
             'Type日付になっているか'
-            If cDocProperties("請求日付").Type <> 3 Then
+            If cDocProperties("請求日付").Type <> Office.MsoDocProperties.msoPropertyTypeDate Then
                 Q1 = False
 
             End If

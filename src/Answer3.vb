@@ -712,13 +712,13 @@ CleanUp:
             Q1 = False
         Else
             MyApp.Visible = False
-            ' The field's orientation is saved, switched to row (1) and hidden (0), then restored.
+            ' The field's orientation is saved, switched to row and hidden, then restored.
             ' This proves pivot tables stay usable under protection.
             Dim BackUse As Double = W.PivotTables(1).PivotFields("企業名").Orientation
-            W.PivotTables(1).PivotFields("企業名").Orientation = 1
-            If W.PivotTables(1).PivotFields("企業名").Orientation <> 1 Then Q1 = False
-            W.PivotTables(1).PivotFields("企業名").Orientation = 0
-            If W.PivotTables(1).PivotFields("企業名").Orientation <> 0 Then Q1 = False
+            W.PivotTables(1).PivotFields("企業名").Orientation = Excel.XlPivotFieldOrientation.xlRowField
+            If W.PivotTables(1).PivotFields("企業名").Orientation <> Excel.XlPivotFieldOrientation.xlRowField Then Q1 = False
+            W.PivotTables(1).PivotFields("企業名").Orientation = Excel.XlPivotFieldOrientation.xlHidden
+            If W.PivotTables(1).PivotFields("企業名").Orientation <> Excel.XlPivotFieldOrientation.xlHidden Then Q1 = False
             W.PivotTables(1).PivotFields("企業名").Orientation = BackUse
             MyApp.Visible = True
         End If
@@ -838,7 +838,7 @@ UnprotectFailed:
         Dim Wo As Workbook = MyApp.Workbooks(1)
         ' The 担当者 field is set to row orientation before checking, which changes the learner's
         ' pivot layout.
-        Ws.PivotTables(1).PivotFields("担当者").Orientation = 1
+        Ws.PivotTables(1).PivotFields("担当者").Orientation = Excel.XlPivotFieldOrientation.xlRowField
         If Wo.SlicerCaches.Count <> 2 Then
             Q1 = False
             Exit Function

@@ -189,14 +189,12 @@ Module Answer4
             Exit Function
         End If
 
-        ' Orientation 1 is a row field, 2 a column field and 0 hidden, as defined by
-        ' XlPivotFieldOrientation.
-        If (MySheet.PivotTables(1).PivotFields("年齢").Orientation <> 1) Then Q1 = False
-        If (MySheet.PivotTables(1).PivotFields("種類").Orientation <> 2) Then Q1 = False
-        If (MySheet.PivotTables(1).PivotFields("性別").Orientation <> 0) Then Q1 = False
-        If (MySheet.PivotTables(1).PivotFields("種類コード").Orientation <> 0) Then Q1 = False
-        If (MySheet.PivotTables(1).PivotFields("地域コード").Orientation <> 0) Then Q1 = False
-        If (MySheet.PivotTables(1).PivotFields("地域").Orientation <> 0) Then Q1 = False
+        If (MySheet.PivotTables(1).PivotFields("年齢").Orientation <> Excel.XlPivotFieldOrientation.xlRowField) Then Q1 = False
+        If (MySheet.PivotTables(1).PivotFields("種類").Orientation <> Excel.XlPivotFieldOrientation.xlColumnField) Then Q1 = False
+        If (MySheet.PivotTables(1).PivotFields("性別").Orientation <> Excel.XlPivotFieldOrientation.xlHidden) Then Q1 = False
+        If (MySheet.PivotTables(1).PivotFields("種類コード").Orientation <> Excel.XlPivotFieldOrientation.xlHidden) Then Q1 = False
+        If (MySheet.PivotTables(1).PivotFields("地域コード").Orientation <> Excel.XlPivotFieldOrientation.xlHidden) Then Q1 = False
+        If (MySheet.PivotTables(1).PivotFields("地域").Orientation <> Excel.XlPivotFieldOrientation.xlHidden) Then Q1 = False
 
         ' Rows 4 to 9 and columns A to H map onto MyValue through i - 4 and j - 1. An empty
         ' expected string skips that cell.
@@ -845,10 +843,10 @@ Module Answer4
             Exit Function
         End If
 
-        If (MySheet.PivotTables(1).PivotFields("駅名").Orientation <> 1) Then Q1 = False
-        If (MySheet.PivotTables(1).PivotFields("間取り").Orientation <> 2) Then Q1 = False
-        If (MySheet.PivotTables(1).PivotFields("ID").Orientation <> 0) Then Q1 = False
-        If (MySheet.PivotTables(1).PivotFields("沿線").Orientation <> 0) Then Q1 = False
+        If (MySheet.PivotTables(1).PivotFields("駅名").Orientation <> Excel.XlPivotFieldOrientation.xlRowField) Then Q1 = False
+        If (MySheet.PivotTables(1).PivotFields("間取り").Orientation <> Excel.XlPivotFieldOrientation.xlColumnField) Then Q1 = False
+        If (MySheet.PivotTables(1).PivotFields("ID").Orientation <> Excel.XlPivotFieldOrientation.xlHidden) Then Q1 = False
+        If (MySheet.PivotTables(1).PivotFields("沿線").Orientation <> Excel.XlPivotFieldOrientation.xlHidden) Then Q1 = False
 
         ' Rows 1 to 10 and columns A to D map onto MyValue through j - 1 and i - 1. An empty
         ' expected string is a blank pivot cell and is skipped.
@@ -1074,13 +1072,13 @@ L1:
         Else
 
             '行／列のラベル再配置
-            ws.PivotTables(1).PivotFields(1).Orientation = 0
-            If ws.PivotTables(1).PivotFields(1).Orientation <> 0 Then
+            ws.PivotTables(1).PivotFields(1).Orientation = Excel.XlPivotFieldOrientation.xlHidden
+            If ws.PivotTables(1).PivotFields(1).Orientation <> Excel.XlPivotFieldOrientation.xlHidden Then
                 Q1 = False
             End If
 
-            ws.PivotTables(1).PivotFields(1).Orientation = 1
-            If ws.PivotTables(1).PivotFields(1).Orientation <> 1 Then
+            ws.PivotTables(1).PivotFields(1).Orientation = Excel.XlPivotFieldOrientation.xlRowField
+            If ws.PivotTables(1).PivotFields(1).Orientation <> Excel.XlPivotFieldOrientation.xlRowField Then
                 Q1 = False
             End If
 

@@ -550,10 +550,10 @@ L0:
         With MyApp.Worksheets(1)
             Dim Range As Excel.Range
             Range = .Range("J4:J44")
-            ' Enum values: Type 4 is xlValidateDate, AlertStyle 1 is xlValidAlertStop and Operator
-            ' 6 is xlLess, so only dates before TODAY() or NOW() are accepted.
+            ' Enum values: Type 4 is xlValidateDate and Operator 6 is xlLess, so only dates before
+            ' TODAY() or NOW() are accepted.
             If Range.Validation.Type <> 4 Then Q1 = False
-            If Range.Validation.AlertStyle <> 1 Then Q1 = False
+            If Range.Validation.AlertStyle <> Excel.XlDVAlertStyle.xlValidAlertStop Then Q1 = False
             If Range.Validation.Operator <> 6 Then Q1 = False
             If Range.Validation.Formula1 <> "=TODAY()" And Range.Validation.Formula1 <> "=NOW()" Then Q1 = False
             If Range.Validation.ErrorTitle <> "エラー" Then Q1 = False

@@ -333,9 +333,8 @@ Module Answer1
         myProducts(17) = "名古屋きしめんセット"
         myProducts(18) = "流しそうめんセット"
         myProducts(19) = "総計"
-        ' Column i + 2 starts at B, so index 19 checks column 21 (U). The array length is narrowed
-        ' to Short to match i.
-        For i = 0 To CShort(myProducts.Length - 1)
+        ' Column i + 2 starts at B, so index 19 checks column 21 (U).
+        For i = 0 To myProducts.Length - 1
             If mywsTarget.Cells(4, i + 2).Value <> myProducts(i) Then Q1 = False
         Next
     End Function

@@ -11,7 +11,7 @@ Module Answer5
     Public Function CheckQ5(QuestionIndex As Short) As Boolean
         On Error Resume Next
 
-        QuestionIndex = CShort(QuestionIndex + 1)
+        QuestionIndex = QuestionIndex + 1
         Select Case QuestionIndex
             Case 1
                 CheckQ5 = CheckQ501()
@@ -120,20 +120,19 @@ Module Answer5
 
         Q1 = True
 
-        ' ColIndex walks rows 4 to 10, not columns.
-        Dim ColIndex As Short = 4
+        Dim RowIndex As Short = 4
         Do
-            Dim s As String = MyApp.ActiveSheet.Cells(ColIndex, 1).Text
-            Dim f As String = MyApp.ActiveSheet.Cells(ColIndex, 4).Formula
-            Dim v As String = MyApp.ActiveSheet.Cells(ColIndex, 4).Text
+            Dim s As String = MyApp.ActiveSheet.Cells(RowIndex, 1).Text
+            Dim f As String = MyApp.ActiveSheet.Cells(RowIndex, 4).Formula
+            Dim v As String = MyApp.ActiveSheet.Cells(RowIndex, 4).Text
             ' IndexOf must be 0, so the formula has to begin with =RIGHT; any function wrapped
             ' around it fails.
             If f.ToUpper.IndexOf("=RIGHT") <> 0 Then Q1 = False
             If f.IndexOf("A") < 0 Then Q1 = False
             ' The displayed result must equal the eighth character of column A's text.
             If v <> s.Substring(7, 1) Then Q1 = False
-            ColIndex = CShort(ColIndex + 1)
-        Loop While ColIndex <= 10
+            RowIndex = RowIndex + 1
+        Loop While RowIndex <= 10
 
         ' D11 must stay empty, so the formula may be filled only through row 10.
         If MyApp.ActiveSheet.Range("D11").Formula <> "" Then Q1 = False
@@ -146,7 +145,7 @@ Module Answer5
 
         Q1 = True
 
-        Dim Rng As Object
+        Dim Condition As Object
 
         ' Every row from 4 to 45 of column F needs a local number format containing both "\" and
         ' ",##0"; F46 must not carry "\".
@@ -160,18 +159,18 @@ Module Answer5
             ElseIf s.IndexOf(",##0") < 0 Then
                 Q1 = False
             End If
-            RowIndex = CShort(RowIndex + 1)
+            RowIndex = RowIndex + 1
         Loop While RowIndex <= 45
 
         If MyApp.ActiveSheet.Range("F46").NumberFormatLocal.IndexOf("\") >= 0 Then Q1 = False
         ' Rule 1 on F4:F45 must be a top-10 rule (TopBottom 1, Rank 10) at priority 1 with exactly
         ' these font and fill colours.
-        Rng = MyApp.ActiveSheet.Range("F4:F45").FormatConditions(1)
-        If Rng.Priority <> 1 Then Q1 = False
-        If Rng.Font.Color <> 24832 Then Q1 = False
-        If Rng.Interior.Color <> 13561798 Then Q1 = False
-        If Rng.TopBottom <> 1 Then Q1 = False
-        If Rng.Rank <> 10 Then Q1 = False
+        Condition = MyApp.ActiveSheet.Range("F4:F45").FormatConditions(1)
+        If Condition.Priority <> 1 Then Q1 = False
+        If Condition.Font.Color <> 24832 Then Q1 = False
+        If Condition.Interior.Color <> 13561798 Then Q1 = False
+        If Condition.TopBottom <> 1 Then Q1 = False
+        If Condition.Rank <> 10 Then Q1 = False
         ' The macro ベスト10 is tested by deleting the learner's rule and letting the macro rebuild
         ' it on the selected range, with Excel hidden meanwhile. Afterwards the sheet holds the
         ' macro's rule, not the hand-made one.
@@ -180,12 +179,12 @@ Module Answer5
             MyApp.ActiveSheet.Range("F4:F45").FormatConditions(1).Delete()
             MyApp.ActiveSheet.Range("F4:F45").Select()
             MyApp.Run("ベスト10")
-            Rng = MyApp.ActiveSheet.Range("F4:F45").FormatConditions(1)
-            If Rng.Priority <> 1 Then Q1 = False
-            If Rng.Font.Color <> 24832 Then Q1 = False
-            If Rng.Interior.Color <> 13561798 Then Q1 = False
-            If Rng.TopBottom <> 1 Then Q1 = False
-            If Rng.Rank <> 10 Then Q1 = False
+            Condition = MyApp.ActiveSheet.Range("F4:F45").FormatConditions(1)
+            If Condition.Priority <> 1 Then Q1 = False
+            If Condition.Font.Color <> 24832 Then Q1 = False
+            If Condition.Interior.Color <> 13561798 Then Q1 = False
+            If Condition.TopBottom <> 1 Then Q1 = False
+            If Condition.Rank <> 10 Then Q1 = False
             MyApp.Visible = True
             ' Row 5 cells outside column F must not have picked up the "\" format.
             If MyApp.ActiveSheet.Range("A5").NumberFormatLocal.IndexOf("\") >= 0 Then Q1 = False

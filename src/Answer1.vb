@@ -142,9 +142,9 @@ Module Answer1
 
         On Error Resume Next
         Dim myChart As Chart
-        Dim myWorksheets As Worksheet
+        Dim myWorksheet As Worksheet
         Q1 = True
-        myWorksheets = MyApp.Worksheets("物件数グラフ")
+        myWorksheet = MyApp.Worksheets("物件数グラフ")
         myChart = MyApp.Charts(1)
         ' Only a stacked 3-D column chart passes.
         If myChart.ChartType <> Excel.XlChartType.xl3DColumnStacked Then Q1 = False
@@ -569,22 +569,22 @@ Module Answer1
     Private Function CheckQ119() As Boolean
         On Error Resume Next
 
-        Dim mySparklineGroups As SparklineGroup
+        Dim mySparklineGroup As SparklineGroup
         Q1 = True
         ' The first sparkline group touching G4:G23 is the one checked.
-        mySparklineGroups = MyApp.Worksheets(1).Range("$G$4:$G$23").SparklineGroups(1)
+        mySparklineGroup = MyApp.Worksheets(1).Range("$G$4:$G$23").SparklineGroups(1)
 
-        If mySparklineGroups.Type <> Excel.XlSparkType.xlSparkLine Then Q1 = False
+        If mySparklineGroup.Type <> Excel.XlSparkType.xlSparkLine Then Q1 = False
         ' The source is compared as an unqualified, relative address string.
-        If mySparklineGroups.SourceData <> "C4:E23" Then Q1 = False
+        If mySparklineGroup.SourceData <> "C4:E23" Then Q1 = False
 
         ' Only the high point may be shown; every other marker type must be hidden.
-        If mySparklineGroups.Points.Highpoint.Visible <> True Then Q1 = False
-        If mySparklineGroups.Points.Firstpoint.Visible <> False Then Q1 = False
-        If mySparklineGroups.Points.Lastpoint.Visible <> False Then Q1 = False
-        If mySparklineGroups.Points.Lowpoint.Visible <> False Then Q1 = False
-        If mySparklineGroups.Points.Markers.Visible <> False Then Q1 = False
-        If mySparklineGroups.Points.Negative.Visible <> False Then Q1 = False
+        If mySparklineGroup.Points.Highpoint.Visible <> True Then Q1 = False
+        If mySparklineGroup.Points.Firstpoint.Visible <> False Then Q1 = False
+        If mySparklineGroup.Points.Lastpoint.Visible <> False Then Q1 = False
+        If mySparklineGroup.Points.Lowpoint.Visible <> False Then Q1 = False
+        If mySparklineGroup.Points.Markers.Visible <> False Then Q1 = False
+        If mySparklineGroup.Points.Negative.Visible <> False Then Q1 = False
     End Function
 
     Private Function CheckQ120() As Boolean
@@ -595,8 +595,8 @@ Module Answer1
         Dim myWorksheet As Worksheet
 
         Dim mywsSrc As Worksheet
-        Dim myslicercacheSrc As Object
-        Dim myslicercacheTarget As Object
+        Dim myslicercacheWalk As Object
+        Dim myslicercacheLayout As Object
         Q1 = True
         myWorkbook = MyApp.ActiveWorkbook
         myWorksheet = MyApp.Worksheets("Sheet1")
@@ -630,30 +630,30 @@ Module Answer1
         If myWorkbook.SlicerCaches.Count <> 2 Then
             Q1 = False
         Else
-            myslicercacheSrc = myWorkbook.SlicerCaches("スライサー_徒歩")
-            myslicercacheTarget = myWorkbook.SlicerCaches("スライサー_間取")
-            If myslicercacheSrc.SlicerItems.Count <> 14 Then
+            myslicercacheWalk = myWorkbook.SlicerCaches("スライサー_徒歩")
+            myslicercacheLayout = myWorkbook.SlicerCaches("スライサー_間取")
+            If myslicercacheWalk.SlicerItems.Count <> 14 Then
                 Q1 = False   ''14を使ってもいいのだろうか？
-            ElseIf myslicercacheTarget.SlicerItems.Count <> 9 Then
+            ElseIf myslicercacheLayout.SlicerItems.Count <> 9 Then
                 Q1 = False
             Else
                 ' Slicer items are addressed by their caption text, not by position.
-                If myslicercacheSrc.SlicerItems("3").Selected <> True Then Q1 = False
-                If myslicercacheSrc.SlicerItems("4").Selected <> True Then Q1 = False
-                If myslicercacheSrc.SlicerItems("5").Selected <> True Then Q1 = False
-                If myslicercacheSrc.SlicerItems("7").Selected <> False Then Q1 = False
-                If myslicercacheSrc.SlicerItems("8").Selected <> False Then Q1 = False
-                If myslicercacheSrc.SlicerItems("10").Selected <> False Then Q1 = False
+                If myslicercacheWalk.SlicerItems("3").Selected <> True Then Q1 = False
+                If myslicercacheWalk.SlicerItems("4").Selected <> True Then Q1 = False
+                If myslicercacheWalk.SlicerItems("5").Selected <> True Then Q1 = False
+                If myslicercacheWalk.SlicerItems("7").Selected <> False Then Q1 = False
+                If myslicercacheWalk.SlicerItems("8").Selected <> False Then Q1 = False
+                If myslicercacheWalk.SlicerItems("10").Selected <> False Then Q1 = False
 
-                If myslicercacheTarget.SlicerItems("1R").Selected <> True Then Q1 = False
-                If myslicercacheTarget.SlicerItems("1DK").Selected <> False Then Q1 = False
-                If myslicercacheTarget.SlicerItems("1K").Selected <> False Then Q1 = False
-                If myslicercacheTarget.SlicerItems("1LDK").Selected <> False Then Q1 = False
-                If myslicercacheTarget.SlicerItems("2DK").Selected <> False Then Q1 = False
-                If myslicercacheTarget.SlicerItems("3DK").Selected <> False Then Q1 = False
-                If myslicercacheTarget.SlicerItems("3LDK").Selected <> False Then Q1 = False
-                If myslicercacheTarget.SlicerItems("2K").Selected <> False Then Q1 = False
-                If myslicercacheTarget.SlicerItems("2LDK").Selected <> False Then Q1 = False
+                If myslicercacheLayout.SlicerItems("1R").Selected <> True Then Q1 = False
+                If myslicercacheLayout.SlicerItems("1DK").Selected <> False Then Q1 = False
+                If myslicercacheLayout.SlicerItems("1K").Selected <> False Then Q1 = False
+                If myslicercacheLayout.SlicerItems("1LDK").Selected <> False Then Q1 = False
+                If myslicercacheLayout.SlicerItems("2DK").Selected <> False Then Q1 = False
+                If myslicercacheLayout.SlicerItems("3DK").Selected <> False Then Q1 = False
+                If myslicercacheLayout.SlicerItems("3LDK").Selected <> False Then Q1 = False
+                If myslicercacheLayout.SlicerItems("2K").Selected <> False Then Q1 = False
+                If myslicercacheLayout.SlicerItems("2LDK").Selected <> False Then Q1 = False
             End If
         End If
     End Function
@@ -697,9 +697,9 @@ Module Answer1
         On Error Resume Next
 
         Dim myChart As Chart
-        Dim myWorksheets As Worksheet
+        Dim myWorksheet As Worksheet
         Q1 = True
-        myWorksheets = MyApp.Worksheets("物件数グラフ")
+        myWorksheet = MyApp.Worksheets("物件数グラフ")
         myChart = MyApp.Charts(1)
         If myChart.ShowAllFieldButtons <> False Then Q1 = False
     End Function
@@ -839,12 +839,12 @@ Module Answer1
     Private Function CheckQ127() As Boolean
         On Error Resume Next
 
-        Dim myWorksheets As Worksheet
+        Dim myWorksheet As Worksheet
         Q1 = True
-        myWorksheets = MyApp.Worksheets(1)
+        myWorksheet = MyApp.Worksheets(1)
         ' The drop-down's list range is compared as an absolute address string.
-        If myWorksheets.DropDowns(1).ListFillRange <> "$I$10:$I$15" Then Q1 = False
-        If myWorksheets.Range("$I$15").Value <> "10代以下" Then Q1 = False
+        If myWorksheet.DropDowns(1).ListFillRange <> "$I$10:$I$15" Then Q1 = False
+        If myWorksheet.Range("$I$15").Value <> "10代以下" Then Q1 = False
     End Function
 
 

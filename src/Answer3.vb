@@ -212,7 +212,6 @@ Module Answer3
         On Error Resume Next
         Q1 = True
         Dim Ws As Worksheet = MyApp.Worksheets("タイム")
-        Dim Wr As Worksheet = Ws.Range("B11")
 
         If Ws.DropDowns.Count <> 1 Then
             Q1 = False
@@ -714,12 +713,12 @@ CleanUp:
             MyApp.Visible = False
             ' The field's orientation is saved, switched to row and hidden, then restored.
             ' This proves pivot tables stay usable under protection.
-            Dim BackUse As Double = W.PivotTables(1).PivotFields("企業名").Orientation
+            Dim SavedOrientation As Double = W.PivotTables(1).PivotFields("企業名").Orientation
             W.PivotTables(1).PivotFields("企業名").Orientation = Excel.XlPivotFieldOrientation.xlRowField
             If W.PivotTables(1).PivotFields("企業名").Orientation <> Excel.XlPivotFieldOrientation.xlRowField Then Q1 = False
             W.PivotTables(1).PivotFields("企業名").Orientation = Excel.XlPivotFieldOrientation.xlHidden
             If W.PivotTables(1).PivotFields("企業名").Orientation <> Excel.XlPivotFieldOrientation.xlHidden Then Q1 = False
-            W.PivotTables(1).PivotFields("企業名").Orientation = BackUse
+            W.PivotTables(1).PivotFields("企業名").Orientation = SavedOrientation
             MyApp.Visible = True
         End If
 

@@ -1326,7 +1326,7 @@ L0:
 
             Dim MyShape As Excel.Shape
             Dim i As Short
-            Dim MySelect As Double
+            Dim MySavedValue As Double
 
             ' The spinner is expected as the second shape.
             MyShape = MyApp.ActiveSheet.Shapes(2)
@@ -1349,7 +1349,7 @@ L0:
                 Q1 = False
             Else
                 ' The spinner value is saved so it can be put back after the month display test.
-                MySelect = MyShape.ControlFormat.Value()
+                MySavedValue = MyShape.ControlFormat.Value()
 
                 ' Writing 1 to 12 into B20 checks that its number format shows each as "n月", for
                 ' example 12 gives "12月".
@@ -1361,7 +1361,7 @@ L0:
                     End If
                 Next
 
-                MyShape.ControlFormat.Value = MySelect
+                MyShape.ControlFormat.Value = MySavedValue
 
             End If
         End If

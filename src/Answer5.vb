@@ -658,7 +658,6 @@ L0:
         Q1 = True
 
         With CType(MyApp.Worksheets("問い合わせフォーム"), Excel.Worksheet)
-            Dim Rng As Excel.Worksheet = .Range("D7")
             If .DropDowns().Count <> 1 Then
                 Q1 = False
             Else
@@ -1058,7 +1057,6 @@ L0:
 
         Q1 = True
 
-        Dim Ary1 As Excel.CustomProperty = MyApp.ActiveWorkbook.CustomDocumentProperties("部員数")
         ' The custom property 部員数 must hold 25, and the workbook must be marked as final.
         If MyApp.ActiveWorkbook.CustomDocumentProperties("部員数").Value <> 25 Then Q1 = False
 
@@ -1262,38 +1260,38 @@ L0:
             Exit Function
         End If
 
-        Dim temp_val As String
+        Dim LockedCell As String
         ' These cells must be locked, so writing "1" has to be refused. A write that lands is
         ' undone before the check fails.
-        Dim tempProtectRng1() As String = {"B3", "B8", "C4", "C5", "F5", "D4", "D6", "E6"}
-        For Each temp_val In tempProtectRng1
+        Dim LockedCells() As String = {"B3", "B8", "C4", "C5", "F5", "D4", "D6", "E6"}
+        For Each LockedCell In LockedCells
             ' 値を保存
-            Dim value As String = CStr(ws1.Range(temp_val).Value)
+            Dim value As String = CStr(ws1.Range(LockedCell).Value)
             ' On a locked cell of a protected sheet the write raises an error that Resume Next
             ' skips, so the old value is still there for the comparison.
-            ws1.Range(temp_val).Value = "1"
-            If ws1.Range(temp_val).Value = "1" Then
-                ws1.Range(temp_val).Value = value
+            ws1.Range(LockedCell).Value = "1"
+            If ws1.Range(LockedCell).Value = "1" Then
+                ws1.Range(LockedCell).Value = value
                 Q1 = False
                 Exit For
             End If
         Next
 
         If Q1 Then
-            Dim temp_val2 As String
+            Dim UnlockedCell As String
             ' These cells must be unlocked: each takes "1" and then gets its old value back. Excel
             ' is hidden while values change.
-            Dim tempProtectRng2() As String = {"B4", "B5", "B6", "B7", "D5", "E5"}
+            Dim UnlockedCells() As String = {"B4", "B5", "B6", "B7", "D5", "E5"}
             MyApp.Visible = False
-            For Each temp_val2 In tempProtectRng2
+            For Each UnlockedCell In UnlockedCells
                 ' 値を保存
-                Dim value2 As String = CStr(ws1.Range(temp_val2).Value)
-                ws1.Range(temp_val2).Value = "1"
-                If ws1.Range(temp_val2).Value <> "1" Then
+                Dim value2 As String = CStr(ws1.Range(UnlockedCell).Value)
+                ws1.Range(UnlockedCell).Value = "1"
+                If ws1.Range(UnlockedCell).Value <> "1" Then
                     Q1 = False
                     Exit For
                 End If
-                ws1.Range(temp_val2).Value = value2
+                ws1.Range(UnlockedCell).Value = value2
             Next
             MyApp.Visible = True
 
@@ -1343,7 +1341,7 @@ L1:
             End If
 
             MyApp.Visible = False
-            Dim temp_str As String = .Range("A9").Value
+            Dim SavedValue As String = .Range("A9").Value
             ' Sets A9 to each code in F6, F9, F12, F15, F18 and F21 and expects B9 to display the
             ' matching G value. A9 is restored afterwards, with Excel hidden while it changes.
             For i As Integer = 6 To 22 Step 3
@@ -1353,7 +1351,7 @@ L1:
                     Exit For
                 End If
             Next
-            .Range("A9").Value = temp_str
+            .Range("A9").Value = SavedValue
             MyApp.Visible = True
 
             ' Only an exact-match VLOOKUP passes, with FALSE or 0 as the last argument. TRUE, 1,

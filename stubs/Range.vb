@@ -232,11 +232,6 @@ Namespace Microsoft.Office.Interop.Excel
             Sheet.Parent.App.Selection = Me
         End Sub
 
-        'セル範囲はワークシートではない（Excel と同じく、変換は実行時に失敗する）
-        Public Shared Narrowing Operator CType(ByVal r As Range) As Worksheet
-            Throw New InvalidCastException("Range を Worksheet に変換できません。")
-        End Operator
-
         Friend Shared Function ColumnName(ByVal c As Integer) As String
             Dim s As String = ""
             While c > 0

@@ -145,10 +145,5 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class CustomProperty
         Public Property Name As String
         Public Property Value As Object
-
-        'ブックのプロパティはシートのプロパティではない（変換は実行時に失敗する）
-        Public Shared Narrowing Operator CType(ByVal p As DocumentProperty) As CustomProperty
-            Throw New InvalidCastException("DocumentProperty を CustomProperty に変換できません。")
-        End Operator
     End Class
 End Namespace
